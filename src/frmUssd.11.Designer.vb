@@ -1,0 +1,53 @@
+Partial Class frmUssd
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnRefreshMissed As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUssdc2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt205 As System.Windows.Forms.TextBox
+    Friend WithEvents TimerSecAuto As System.Windows.Forms.Timer
+    Friend WithEvents lblPort6 As System.Windows.Forms.Label
+    Friend WithEvents lblPort5 As System.Windows.Forms.Label
+    Friend WithEvents lblPort4 As System.Windows.Forms.Label
+    Friend WithEvents lblPort3 As System.Windows.Forms.Label
+    Friend WithEvents lblPort2 As System.Windows.Forms.Label
+    Friend WithEvents txtUssd As System.Windows.Forms.TextBox
+    Friend WithEvents lblPort1 As System.Windows.Forms.Label
+    Friend WithEvents btnResetMissed As System.Windows.Forms.Button
+    Friend WithEvents btnGetSims As System.Windows.Forms.Button
+    Friend WithEvents lblProgress As System.Windows.Forms.Label
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnRunUssd As System.Windows.Forms.Button
+    Friend WithEvents txtRet01 As System.Windows.Forms.TextBox
+    Friend WithEvents txtRet02 As System.Windows.Forms.TextBox
+    Friend WithEvents txtRet03 As System.Windows.Forms.TextBox
+    Friend WithEvents txtRet06 As System.Windows.Forms.TextBox
+    Friend WithEvents txtRet05 As System.Windows.Forms.TextBox
+    Friend WithEvents txtRet04 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd2 As System.Windows.Forms.Button
+    Friend WithEvents btnRunUssd3 As System.Windows.Forms.Button
+    Friend WithEvents btnRunUssd4 As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUssdc5 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd5 As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc6 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd6 As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc7 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd7 As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc8 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd8 As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc9 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd9 As System.Windows.Forms.Button
+    Friend WithEvents txtUssdc10 As System.Windows.Forms.TextBox
+    Friend WithEvents btnRunUssd10 As System.Windows.Forms.Button
+    Friend WithEvents btnClear As System.Windows.Forms.Button
+    Friend WithEvents btnRR As System.Windows.Forms.Button
+    Friend WithEvents btnUssdReset As System.Windows.Forms.Button
+    Friend WithEvents btnClearSMS As System.Windows.Forms.Button
+    Friend WithEvents btnReadSms As System.Windows.Forms.Button
+    Friend WithEvents lblNum6 As System.Windows.Forms.Label
+    Friend WithEvents lblNum5 As System.Windows.Forms.Label
+    Friend WithEvents lblNum4 As System.Windows.Forms.Label
+    Friend WithEvents lblNum3 As System.Windows.Forms.Label
+    Friend WithEvents lblNum2 As System.Windows.Forms.Label
+End Class

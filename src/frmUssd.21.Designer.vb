@@ -1,0 +1,66 @@
+Partial Class frmUssd
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ckbtnOCMAuto As System.Windows.Forms.CheckBox
+    Friend WithEvents btnOCMAuto As System.Windows.Forms.Button
+    Friend WithEvents ckbtnOCGetBalPAy2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cktxtDelayInSC As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbtnGetBal2EC As System.Windows.Forms.CheckBox
+    Friend WithEvents btnAutoVCnormECOne As System.Windows.Forms.Button
+    Friend WithEvents ckbtnVodaCashFreeTransfer As System.Windows.Forms.CheckBox
+    Friend WithEvents btnVodaCashFreeTransfer As System.Windows.Forms.Button
+    Friend WithEvents ckbtnOCFreeTransfer As System.Windows.Forms.CheckBox
+    Friend WithEvents btnOCFreeTransfer As System.Windows.Forms.Button
+    Friend WithEvents txtOCTransferAll As System.Windows.Forms.TextBox
+    Friend WithEvents txtOCtopupDelayCash As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage11 As System.Windows.Forms.TabPage
+    Friend WithEvents btnAddNumbersToOCsms As System.Windows.Forms.Button
+    Friend WithEvents lblCountPresms As System.Windows.Forms.Label
+    Friend WithEvents btnClearOCsms As System.Windows.Forms.Button
+    Friend WithEvents lblOCDonesms As System.Windows.Forms.Label
+    Friend WithEvents txtOCNumbersms As System.Windows.Forms.TextBox
+    Friend WithEvents lstOCNumberssms As System.Windows.Forms.ListBox
+    Friend WithEvents txtLoopSsms As System.Windows.Forms.TextBox
+    Friend WithEvents txtLoopFsms As System.Windows.Forms.TextBox
+    Friend WithEvents ckbtnSendSmsToNumber As System.Windows.Forms.CheckBox
+    Friend WithEvents txtSMStothisnumber As System.Windows.Forms.TextBox
+    Friend WithEvents txtSmsWait As System.Windows.Forms.TextBox
+    Friend WithEvents btnSendSmsToNumber As System.Windows.Forms.Button
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents btn2G As System.Windows.Forms.Button
+    Friend WithEvents txtWebSign As System.Windows.Forms.TextBox
+    Friend WithEvents tabServer As System.Windows.Forms.TabPage
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents txtWebQryOperator As System.Windows.Forms.TextBox
+    Friend WithEvents txtWebQrySign As System.Windows.Forms.TextBox
+    Friend WithEvents lblQryCount As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents txtWebQryMonth As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents txtWebQryDay As System.Windows.Forms.TextBox
+    Friend WithEvents lstWebQry As System.Windows.Forms.ListBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents btnwebQry As System.Windows.Forms.Button
+    Friend WithEvents btnSaveASqry As System.Windows.Forms.Button
+    Friend WithEvents btnExport2qry As System.Windows.Forms.Button
+    Friend WithEvents lbladdedtoQry As System.Windows.Forms.Label
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents txtNumberToAddinRobot As System.Windows.Forms.TextBox
+    Friend WithEvents ckbtnAutoES_Seres As System.Windows.Forms.CheckBox
+    Friend WithEvents btnAutoES_Seres As System.Windows.Forms.Button
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents txtESAdd As System.Windows.Forms.TextBox
+    Friend WithEvents txtESSub As System.Windows.Forms.TextBox
+    Friend WithEvents TempCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents btnECConvertTocash As System.Windows.Forms.Button
+    Friend WithEvents btnECRun777111 As System.Windows.Forms.Button
+    Friend WithEvents ckbtnECRun777111 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbtnTransGiftAutoSpValAll0 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbtnVodaAuto3652 As System.Windows.Forms.CheckBox
+    Friend WithEvents btnVodaAuto3652 As System.Windows.Forms.Button
+    Friend WithEvents ck365_90 As System.Windows.Forms.CheckBox
+    Friend WithEvents ck365_T As System.Windows.Forms.CheckBox
+    Friend WithEvents ck365_901 As System.Windows.Forms.CheckBox
+
+End Class
