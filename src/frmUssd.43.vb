@@ -1,5 +1,4 @@
 Imports System.Data
-Imports MySql.Data.MySqlClient
 Partial Public Class frmUssd
     Inherits Form
 
