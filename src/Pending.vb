@@ -25,18 +25,6 @@ Public Class cdataMysql
     End Sub
 End Class
 
-Module encoding_mod
-    Public Function GetCommandCode(ByVal text As String) As String
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Function
-    Public Function StrToByteArray(ByVal hex As String) As Byte()
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Function
-    Public Function Decode7Bit(ByVal hex As String) As String
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Function
-End Module
-
 Module TscPrinter
     Public Sub openport(ByVal printerName As String)
         Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
@@ -76,36 +64,6 @@ Namespace SMS.Encoder
 End Namespace
 
 Partial Public Class frmUssd
-    Private Sub DisablePort(ByVal port As Label)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Sub DisablePortdonnt(ByVal port As Label)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Sub OutBoxDrop(ByVal port As Label, ByVal text As String)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Sub OutBoxDropCon(ByVal portName As String, ByVal status As String)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Sub OutBoxDropNumber(ByVal port As Label)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Sub OutOfgetnumber(ByVal port As Label)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Function GetNumberByPort(ByVal portName As String) As String
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Function
-    Private Sub AddToBalBox(ByVal port As Label, ByVal bal As Double)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Sub savedataToReg(ByVal key As String, ByVal value As String)
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Sub
-    Private Function getdataFromReg(ByVal key As String) As String
-        Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
-    End Function
     Private Function GetSmsCenter(ByVal number As String) As String
         Throw New NotImplementedException("Issue 6: SMS: the PDU encoder, reading and deleting the SIM's messages, the SMS list")
     End Function
