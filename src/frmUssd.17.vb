@@ -194,7 +194,7 @@ L0:
     ''' A licence level below 6 blocks the run. At 7 or above the gift checkbox must also be ticked,
     ''' while exactly 6 runs without it.
     ''' </summary>
-    Private Sub btnRun02_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRun02.Click, btnRun02Nm.Click
+    Private Sub btnRun02_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRun02.Click, btnRun02Nm.Click, btnRun02NmDwl.Click
         If MysqlConn.MainProgLic < 6 Then
             lblProgress.Text = "Inactive function"
             Exit Sub

@@ -7,26 +7,26 @@ Imports System.Text
 Partial Public Class frmUssd
     Inherits Form
 
-    Private Sub lblCard4_Click(sender As Object, e As EventArgs) Handles lblCard4.Click
+    Private Sub lblCard4_Click(sender As Object, e As EventArgs) Handles lblCard1.Click, lblCard4.Click
 
         ' The clipboard text is accepted only when it is exactly 11 characters; otherwise the
         ' label keeps its value.
         If Clipboard.GetText.Length = 11 Then
-            lblCard4.Text = Clipboard.GetText
+            sender.Text = Clipboard.GetText
         End If
 
     End Sub
-    Private Sub lblCard5_Click(sender As Object, e As EventArgs) Handles lblCard5.Click
+    Private Sub lblCard5_Click(sender As Object, e As EventArgs) Handles lblCard2.Click, lblCard5.Click
 
         If Clipboard.GetText.Length = 11 Then
-            lblCard5.Text = Clipboard.GetText
+            sender.Text = Clipboard.GetText
         End If
 
     End Sub
-    Private Sub lblCard6_Click(sender As Object, e As EventArgs) Handles lblCard6.Click
+    Private Sub lblCard6_Click(sender As Object, e As EventArgs) Handles lblCard3.Click, lblCard6.Click
 
         If Clipboard.GetText.Length = 11 Then
-            lblCard6.Text = Clipboard.GetText
+            sender.Text = Clipboard.GetText
         End If
 
     End Sub

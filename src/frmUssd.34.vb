@@ -225,6 +225,12 @@ AtBottom:
         End If
         txtCashNextMaster.Focus()
     End Sub
+    Private Sub lblPort1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblPort1.MouseDoubleClick
+
+
+        lblNum1.Text = ""
+
+    End Sub
     Private Sub lblPort2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblPort2.MouseDoubleClick
 
 

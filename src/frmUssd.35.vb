@@ -32,7 +32,7 @@ Partial Public Class frmUssd
 
     Friend WithEvents gboxLock As System.Windows.Forms.GroupBox
 
-    Private Sub btnOnOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOnOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOnOut.Click
         On Error Resume Next
         ' Below 50 the run stops, and only the error code appears on lblProgress.
         If MainProgLic < 50 Then
@@ -152,7 +152,7 @@ Partial Public Class frmUssd
     ''' <summary>
     ''' This copies the clicked label's text. Red marks it as already copied.
     ''' </summary>
-    Private Sub lblONmc1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblONmc1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblONmc1.Click, lblONmc2.Click, lblONmc3.Click, lblONmc4.Click, lblONmc5.Click, lblONmc6.Click
         Clipboard.Clear()
         Clipboard.SetText(sender.text)
         sender.forecolor = Color.Red
@@ -324,18 +324,18 @@ L2:
         Application.DoEvents()
     End Sub
 
-    Private Sub txtONorder1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtONorder1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtONorder1.KeyPress
         ' Pressing Enter stores this row's order number against its card code.
         If Asc(e.KeyChar) = Keys.Enter Then
             UpdateCardData(lblONmc1.Text, txtONorder1.Text)
         End If
     End Sub
 
-    Private Sub btnPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPic.Click
 
     End Sub
     Dim LastGenNumber As Integer
-    Private Sub btnAutoGet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAutoGet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAutoGet.Click
         ' An empty registry value gives 0, so the first number issued is 1. A stored 41 gives 42.
         LastGenNumber = CInt(Val(getdataFromReg("LastGenNumber")))
         ' Only empty order boxes whose row holds a code longer than 10 characters are filled.
@@ -366,13 +366,13 @@ L2:
         savedataToReg("LastGenNumber", LastGenNumber.ToString)
     End Sub
 
-    Private Sub txtONorder2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtONorder2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtONorder2.KeyPress
         If Asc(e.KeyChar) = Keys.Enter Then
             UpdateCardData(lblONmc2.Text, txtONorder2.Text)
         End If
     End Sub
 
-    Private Sub txtONorder3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtONorder3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtONorder3.KeyPress
         If Asc(e.KeyChar) = Keys.Enter Then
             UpdateCardData(lblONmc3.Text, txtONorder3.Text)
         End If
@@ -381,26 +381,26 @@ L2:
     ''' <summary>
     ''' This ends the whole application at once, without normal form closing.
     ''' </summary>
-    Private Sub btnLockNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLockNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLockNo.Click
         End
     End Sub
-    Private Sub btnLockOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLockOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLockOK.Click
         gboxLock.Visible = False
     End Sub
 
-    Private Sub txtONorder4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtONorder4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtONorder4.KeyPress
         If Asc(e.KeyChar) = Keys.Enter Then
             UpdateCardData(lblONmc4.Text, txtONorder4.Text)
         End If
     End Sub
 
-    Private Sub txtONorder5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtONorder5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtONorder5.KeyPress
         If Asc(e.KeyChar) = Keys.Enter Then
             UpdateCardData(lblONmc5.Text, txtONorder5.Text)
         End If
     End Sub
 
-    Private Sub txtONorder6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtONorder6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtONorder6.KeyPress
         If Asc(e.KeyChar) = Keys.Enter Then
             UpdateCardData(lblONmc6.Text, txtONorder6.Text)
         End If

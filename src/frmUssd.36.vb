@@ -5,7 +5,7 @@ Partial Public Class frmUssd
     Friend WithEvents txtTransP As System.Windows.Forms.TextBox
     Friend WithEvents chkAutoMain As System.Windows.Forms.CheckBox
 
-    Private Sub btnAutoVC_SeresWtop_Click(sender As Object, e As EventArgs)
+    Private Sub btnAutoVC_SeresWtop_Click(sender As Object, e As EventArgs) Handles btnAutoVC_SeresWtop.Click
         Dim seres As Integer = 0
         ' A licence level below 6 disables the whole sequence.
         If MainProgLic < 6 Then

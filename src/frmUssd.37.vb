@@ -4,7 +4,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class frmUssd
     Inherits Form
 
-    Private Sub btnAutoVC_ChargePoints_Click(sender As Object, e As EventArgs)
+    Private Sub btnAutoVC_ChargePoints_Click(sender As Object, e As EventArgs) Handles btnAutoVC_ChargePoints.Click
         ' Any run-time error is skipped and execution goes on with the next statement, so a
         ' failing step does not end the run.
         On Error Resume Next
@@ -385,7 +385,7 @@ DoSubOC:
 
     End Sub
 
-    Private Sub txtQryOrder_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtQryOrder_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtQryOrder.KeyPress
         If Asc(e.KeyChar) = 13 Then
             GetCardData(txtQryOrder.Text)
         End If
@@ -395,7 +395,7 @@ DoSubOC:
 
     End Sub
 
-    Private Sub txtQryOrder_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub txtQryOrder_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles txtQryOrder.MouseDoubleClick
         ' Updates only when the query holds 5 to 7 characters and lblONnumQ holds more than 5.
         If txtQryOrder.Text.Length >= 5 And txtQryOrder.Text.Length < 8 And lblONnumQ.Text.Length > 5 Then
             UpdateCardData(lblONmcQ.Text, txtQryOrder.Text)

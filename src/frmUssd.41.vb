@@ -8,7 +8,7 @@ Partial Public Class frmUssd
 
     Friend WithEvents txtTayerValue As System.Windows.Forms.TextBox
 
-    Private Sub btnTayerPullAllBals_Click(sender As Object, e As System.EventArgs)
+    Private Sub btnTayerPullAllBals_Click(sender As Object, e As System.EventArgs) Handles btnTayerPullAllBals.Click
         Dim yy As Integer
         yy = 0
         If MainProgLic < 11 Then
@@ -122,7 +122,7 @@ Partial Public Class frmUssd
         lblProgress.Text = "OK"
     End Sub
 
-    Private Sub btnTayerGetBal_Click(sender As Object, e As System.EventArgs)
+    Private Sub btnTayerGetBal_Click(sender As Object, e As System.EventArgs) Handles btnTayerGetBal.Click
 
 
         Dim yy As Integer
@@ -366,7 +366,7 @@ L1:
 
     End Function
 
-    Private Sub btnTayerfromMtoN_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnTayerfromMtoN_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTayerfromMtoN.Click
         ' Resume Next lets any error move on to the next statement, so EnableCntl still runs.
         On Error Resume Next
         Dim yy As Integer

@@ -240,7 +240,7 @@ EndTayerSeries:
         lblProgress.Text = "OK"
     End Sub
 
-    Private Sub btnOCGetBal2_Click(sender As Object, e As EventArgs)
+    Private Sub btnOCGetBal2_Click(sender As Object, e As EventArgs) Handles btnOCGetBal2.Click
         Dim c As Integer = 0
         If MainProgLic < 11 Then lblProgress.Text = "Inactive function" : Exit Sub
         If Not txtOCPass.Text.Trim.Length = 6 Then

@@ -716,7 +716,7 @@ l1:
         MainTC.TabPages.Remove(MainTC.TabPages("tabTayer"))
 
     End Sub
-    Private Sub lblOCMain_Click(sender As Object, e As EventArgs)
+    Private Sub lblOCMain_Click(sender As Object, e As EventArgs) Handles lblOCMain.Click
         txtOCNextMain.Text = lblOCMain.Text
     End Sub
 
