@@ -52,30 +52,7 @@ Module TscPrinter
     End Sub
 End Module
 
-Namespace SMS.Encoder
-    Public Class SMS
-        Public Enum ENUM_TP_VALID_PERIOD
-            Maximum = 255
-        End Enum
-        Public Shared Function GetPDU(ByVal serviceCentre As String, ByVal destination As String, ByVal dataCodingScheme As Integer, ByVal validPeriod As Integer, ByVal messageReference As Integer, ByVal statusReport As Boolean, ByVal text As String) As String()
-            Throw New NotImplementedException("Issue 6: SMS: the PDU encoder, reading and deleting the SIM's messages, the SMS list")
-        End Function
-    End Class
-End Namespace
-
 Partial Public Class frmUssd
-    Private Function GetSmsCenter(ByVal number As String) As String
-        Throw New NotImplementedException("Issue 6: SMS: the PDU encoder, reading and deleting the SIM's messages, the SMS list")
-    End Function
-    Private Sub ReadSMSSM30E(ByVal port As Label, ByVal ret As TextBox, ByVal bal As Label, ByVal num As Label)
-        Throw New NotImplementedException("Issue 6: SMS: the PDU encoder, reading and deleting the SIM's messages, the SMS list")
-    End Sub
-    Private Sub DelSMSSM30E(ByVal port As Label)
-        Throw New NotImplementedException("Issue 6: SMS: the PDU encoder, reading and deleting the SIM's messages, the SMS list")
-    End Sub
-    Private Sub AddBoxToLstPreSMS(ByVal item As String)
-        Throw New NotImplementedException("Issue 6: SMS: the PDU encoder, reading and deleting the SIM's messages, the SMS list")
-    End Sub
     Private Sub TransVCfromMsToNm(ByVal msPort As Label, ByVal dstNum As Label, ByVal dstPort As Label, ByVal msRet As TextBox, ByVal dstRet As TextBox, ByVal amount As TextBox)
         Throw New NotImplementedException("Issue 7: Vodafone Cash: the missing transfer, sweep and PIN routines")
     End Sub

@@ -5,7 +5,7 @@
 Module encoding_mod
     ' The GSM 03.38 default alphabet: the character of each septet 0 to 127 (27 is the escape to
     ' the extension table and stands as a space here).
-    Private Const GsmAlphabet As String = "@£$¥èéùìòÇ" & vbLf & "Øø" & vbCr & "Åå" & _
+    Friend Const GsmAlphabet As String = "@£$¥èéùìòÇ" & vbLf & "Øø" & vbCr & "Åå" & _
         "Δ_ΦΓΛΩΠΨΣΘΞ" & " " & "ÆæßÉ" & " !""#¤%&'()*+,-./0123456789:;<=>?" & _
         "¡ABCDEFGHIJKLMNOPQRSTUVWXYZÄÖÑÜ§¿abcdefghijklmnopqrstuvwxyzäöñüà"
 
