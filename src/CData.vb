@@ -1,0 +1,40 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports Mono.Data.Sqlite
+
+'The local database file, over SQLite. The form's SQL is Jet's and runs as it comes, save its
+'#date# literals: they become 'yyyy-MM-dd HH:mm:ss' text, the form in which dates are stored,
+'so they compare as dates. Both calls throw on failure; the callers catch and report.
+Public Class CData
+    Private ReadOnly ConnStr As String
+
+    Public Sub New(ByVal path As String)
+        ' The form names the file with "\"; SQLite opens it itself and needs this system's separator.
+        ConnStr = "Data Source=" & path.Replace("\"c, IO.Path.DirectorySeparatorChar) & ";FailIfMissing=True"
+        ' Opens it once so a missing file fails here, as the form's Reset expects.
+        Using conn As New SqliteConnection(ConnStr)
+            conn.Open()
+        End Using
+    End Sub
+
+    Public Function QueryDatabase(ByVal sql As String) As DataTable
+        Dim table As New DataTable
+        Using conn As New SqliteConnection(ConnStr), adapter As New SqliteDataAdapter(JetDates(sql), conn)
+            adapter.Fill(table)
+        End Using
+        Return table
+    End Function
+
+    Public Sub DatabaseCommand(ByVal sql As String)
+        Using conn As New SqliteConnection(ConnStr), cmd As New SqliteCommand(JetDates(sql), conn)
+            conn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' Quoted text passes unchanged; a #...# outside quotes holds a date the form wrote with
+    ' CStr, in the current culture, e.g. #12/15/2024# becomes '2024-12-15 00:00:00'.
+    Private Shared Function JetDates(ByVal sql As String) As String
+        Return Regex.Replace(sql, "'(?:[^']|'')*'|#([^#']*)#", Function(m) If(m.Groups(1).Success, "'" & Date.Parse(m.Groups(1).Value).ToString("yyyy-MM-dd HH:mm:ss") & "'", m.Value))
+    End Function
+End Class
