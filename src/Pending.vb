@@ -1,18 +1,6 @@
 'Placeholders for members that an open issue writes; each throws naming that issue.
 'The issue that writes a member removes its placeholder here.
 
-Public Class cdataMysql
-    Public Sub New()
-        Throw New NotImplementedException("Issue 5: The local and remote databases: CData, cdataMysql and their schemas")
-    End Sub
-    Public Function QueryDatabase(ByVal sql As String) As DataTable
-        Throw New NotImplementedException("Issue 5: The local and remote databases: CData, cdataMysql and their schemas")
-    End Function
-    Public Sub DatabaseCommand(ByVal sql As String)
-        Throw New NotImplementedException("Issue 5: The local and remote databases: CData, cdataMysql and their schemas")
-    End Sub
-End Class
-
 Module encoding_mod
     Public Function GetCommandCode(ByVal text As String) As String
         Throw New NotImplementedException("Issue 4: The modem I/O core: encoding_mod, the line helpers and the settings store")
