@@ -17,4 +17,28 @@ Public Module Helpers
         c.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
         Application.DoEvents()
     End Sub
+
+    'Raises the control's KeyPress for a typed character, through its own OnKeyPress.
+    Public Sub KeyPress(ByVal c As Control, ByVal ch As Char)
+        c.GetType().GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {New KeyPressEventArgs(ch)})
+        Application.DoEvents()
+    End Sub
+
+    'Answers the next InputBox: once it shows, types the text into it and presses OK.
+    Public Sub AnswerInputBox(ByVal text As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                               If box Is Nothing Then Return
+                               t.Stop()
+                               box.Controls.OfType(Of TextBox)().First().Text = text
+                               box.AcceptButton.PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    'The form's local database (maindb.ngm beside the exe), for a test's own rows.
+    Public Function LocalDb() As CData
+        Return New CData(Application.StartupPath & "\maindb.ngm")
+    End Function
 End Module
