@@ -17,16 +17,23 @@ Public Class CData
         End Using
     End Sub
 
-    Public Function QueryDatabase(ByVal sql As String) As DataTable
+    ' values, when given, are bound in order as @p0, @p1, ... in the SQL.
+    Public Function QueryDatabase(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
         Dim table As New DataTable
         Using conn As New SqliteConnection(ConnStr), adapter As New SqliteDataAdapter(JetDates(sql), conn)
+            For i = 0 To values.Length - 1
+                adapter.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
+            Next
             adapter.Fill(table)
         End Using
         Return table
     End Function
 
-    Public Sub DatabaseCommand(ByVal sql As String)
+    Public Sub DatabaseCommand(ByVal sql As String, ByVal ParamArray values() As Object)
         Using conn As New SqliteConnection(ConnStr), cmd As New SqliteCommand(JetDates(sql), conn)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
             conn.Open()
             cmd.ExecuteNonQuery()
         End Using

@@ -124,31 +124,3 @@ Partial Public Class frmUssd
         End Get
     End Property
 End Class
-
-Public Class frmAddCards
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmAddVCNums
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmSrvNums
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmfawrysms
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
