@@ -21,8 +21,9 @@ Public Class FormsTests
 
     <Test>
     Public Sub AddedCardValuesAreOfferedWhenTheMainFormNextLoads()
-        Dim c = AddTwoDeleteFirst(Of frmAddCards)(Helpers.OpenForm(2).btnAddCards, Function(x) x.dataViewGridCards, Function(x) {x.txtCardid, x.txtEvalue}, {"T10A", "713"}, {"T10B", "714"})
-        c.Close()
+        Dim m = Helpers.OpenForm(2)
+        AddTwoDeleteFirst(Of frmAddCards)(m.btnAddCards, Function(x) x.dataViewGridCards, Function(x) {x.txtCardid, x.txtEvalue}, {"T10A", "713"}, {"T10B", "714"}).Close()
+        m.Hide()
         Dim rows = Helpers.LocalDb().QueryDatabase("select evalue, eets, estatus from cardscharge where cardid like 'T10%'")
         Dim f = Helpers.OpenForm(2)
         Helpers.LocalDb().DatabaseCommand("delete from cardscharge where cardid like 'T10%'")
