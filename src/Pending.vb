@@ -25,33 +25,6 @@ Public Class cdataMysql
     End Sub
 End Class
 
-Module TscPrinter
-    Public Sub openport(ByVal printerName As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub closeport()
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub clearbuffer()
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub setup(ByVal width As String, ByVal height As String, ByVal speed As String, ByVal density As String, ByVal sensor As String, ByVal vertical As String, ByVal offset As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub sendcommand(ByVal command As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub windowsfont(ByVal x As Integer, ByVal y As Integer, ByVal fontHeight As Integer, ByVal rotation As Integer, ByVal fontStyle As Integer, ByVal fontUnderline As Integer, ByVal faceName As String, ByVal content As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub barcode(ByVal x As String, ByVal y As String, ByVal type As String, ByVal height As String, ByVal readable As String, ByVal rotation As String, ByVal narrow As String, ByVal wide As String, ByVal code As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub printlabel(ByVal sets As String, ByVal copies As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-End Module
-
 Namespace SMS.Encoder
     Public Class SMS
         Public Enum ENUM_TP_VALID_PERIOD
