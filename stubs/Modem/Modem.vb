@@ -14,8 +14,9 @@
 '   sender and text as UCS2 hex after AT+CSCS="UCS2"; AT+CMGD=<index>[,<flag>] removes one
 '   (all for a flag above 0).
 ' Reply script lines: "<request>TAB<reply>", or "SMS TAB <sender> TAB <text>" for a stored
-' message; "\n" in a reply or text is a line break. Every command received goes to the log
-' file, a USSD request with its text decoded after it in brackets.
+' message; "\n" in a reply or text is a line break; a line without a TAB is a comment. Every
+' command received goes to the log file, a USSD request with its text decoded after it in
+' brackets.
 Imports System.IO
 Imports System.Text
 
