@@ -248,6 +248,7 @@ L0:
         lstOCNumberssms.Items.Clear()
 
         lblOCDonesms.Text = "0"
+        lblCountPresms.Text = "0"
 
     End Sub
     ''' <summary>
