@@ -32,8 +32,7 @@ Namespace SMS.Encoder
         Public Shared Function GetPDU(ByVal serviceCentre As String, ByVal destination As String, ByVal dataCodingScheme As Integer, ByVal validPeriod As Integer, ByVal messageReference As Integer, ByVal statusReport As Boolean, ByVal text As String) As String()
             Dim septets As New List(Of Integer)
             For Each c As Char In text
-                ' Septet 27 stands as a space in the shared alphabet, so a space is 32 here.
-                Dim k As Integer = If(c = " "c, 32, GsmAlphabet.IndexOf(c))
+                Dim k As Integer = GsmAlphabet.IndexOf(c)
                 If k < 0 And GsmExtension.IndexOf(c) >= 0 Then
                     septets.Add(27)
                     k = GsmExtensionCode(GsmExtension.IndexOf(c))

@@ -4,9 +4,9 @@
 ''' </summary>
 Module encoding_mod
     ' The GSM 03.38 default alphabet: the character of each septet 0 to 127 (27 is the escape to
-    ' the extension table and stands as a space here).
+    ' the extension table).
     Friend Const GsmAlphabet As String = "@£$¥èéùìòÇ" & vbLf & "Øø" & vbCr & "Åå" & _
-        "Δ_ΦΓΛΩΠΨΣΘΞ" & " " & "ÆæßÉ" & " !""#¤%&'()*+,-./0123456789:;<=>?" & _
+        "Δ_ΦΓΛΩΠΨΣΘΞ" & ChrW(27) & "ÆæßÉ" & " !""#¤%&'()*+,-./0123456789:;<=>?" & _
         "¡ABCDEFGHIJKLMNOPQRSTUVWXYZÄÖÑÜ§¿abcdefghijklmnopqrstuvwxyzäöñüà"
 
     ''' <summary>

@@ -449,7 +449,7 @@ FN:
                 Dim strno2 As String
 
                 Dim p As Integer
-
+                p = str.IndexOf("+CUSD: ")
 
                 strno2 = str.Substring(p + 10, str.Length - p - 10).Trim.Trim("o"c).Trim(vbCr).Trim(vbCr).Trim.Trim(",")
 

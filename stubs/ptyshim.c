@@ -3,15 +3,20 @@
  * pseudo-terminal refuses ("Inappropriate ioctl for device"). Preloaded (LD_PRELOAD), this shim
  * answers those ioctls for terminals that refuse them, keeping DTR and RTS as set and showing
  * CTS, DSR and CD up, as a modem's driver does. Everything else goes to the real ioctl.
+ * A modem's driver also answers a read at once when nothing waits (SerialPort.ReadExisting
+ * returns ""), where Mono would wait in poll on the pseudo-terminal: for the ports whose lines
+ * the shim answers, poll reports them readable, and the read of nothing returns at once.
  * Build: gcc -shared -fPIC -o ptyshim.so ptyshim.c -ldl */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
+#include <poll.h>
 #include <stdarg.h>
 #include <sys/ioctl.h>
 #include <unistd.h>
 
 static int lines[1024];
+static char serial[1024];
 
 int ioctl(int fd, unsigned long request, ...)
 {
@@ -26,6 +31,7 @@ int ioctl(int fd, unsigned long request, ...)
     if (r == 0 || errno != ENOTTY || fd < 0 || fd >= 1024 || !isatty(fd))
         return r;
     int *bits = arg;
+    serial[fd] = 1;
     switch (request) {
     case TIOCMGET:
         *bits = lines[fd] | TIOCM_CTS | TIOCM_DSR | TIOCM_CD;
@@ -42,4 +48,18 @@ int ioctl(int fd, unsigned long request, ...)
     }
     errno = ENOTTY;
     return r;
+}
+
+int poll(struct pollfd *fds, nfds_t nfds, int timeout)
+{
+    static int (*real)(struct pollfd *, nfds_t, int);
+    if (!real)
+        real = (int (*)(struct pollfd *, nfds_t, int))dlsym(RTLD_NEXT, "poll");
+    if (nfds != 1 || fds[0].fd < 0 || fds[0].fd >= 1024 || !serial[fds[0].fd] || !isatty(fds[0].fd))
+        return real(fds, nfds, timeout);
+    int r = real(fds, nfds, 0);
+    if (r != 0)
+        return r;
+    fds[0].revents = fds[0].events & POLLIN;
+    return 1;
 }

@@ -3,6 +3,7 @@ Public Class CodecTests
     <Test>
     Public Sub RequestsArePackedSeptets()
         Assert.That(encoding_mod.GetCommandCode("*878#"), Iz.EqualTo("AT+CUSD=1,""2ADC0D3702"",15"))
+        Assert.That(encoding_mod.GetCommandCode("hi 1"), Iz.EqualTo("AT+CUSD=1,""E8342806"",15"))
         ' The eighth septet fills the seven spare bits of the seventh byte.
         Assert.That(encoding_mod.GetCommandCode("12345678"), Iz.EqualTo("AT+CUSD=1,""31D98C56B3DD70"",15"))
     End Sub
