@@ -109,19 +109,7 @@ Partial Public Class frmUssd
     Private Sub fullNums(ByVal index As Integer)
         Throw New NotImplementedException("Issue 7: Vodafone Cash: the missing transfer, sweep and PIN routines")
     End Sub
-    Private Sub ApplyUssdVCGIFTS365_get_93(ByVal port As Label, ByVal code As String)
-        Throw New NotImplementedException("Issue 8: Vodafone 365 offers, the full 365 run, Cash Kings and the USSD macro")
-    End Sub
-    Private Sub ApplyUssdVCGIFTS365_getRet(ByVal port As Label)
-        Throw New NotImplementedException("Issue 8: Vodafone 365 offers, the full 365 run, Cash Kings and the USSD macro")
-    End Sub
-    Private Sub btnVodaAuto3652_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotImplementedException("Issue 8: Vodafone 365 offers, the full 365 run, Cash Kings and the USSD macro")
-    End Sub
     Private Sub btnCashKing_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotImplementedException("Issue 8: Vodafone 365 offers, the full 365 run, Cash Kings and the USSD macro")
-    End Sub
-    Private Sub btnMacro_Click(ByVal sender As Object, ByVal e As EventArgs)
         Throw New NotImplementedException("Issue 8: Vodafone 365 offers, the full 365 run, Cash Kings and the USSD macro")
     End Sub
     Private Sub ApplyUssdCodeOC_Mex_Master2(ByVal msPort As Label, ByVal dstNumber As String, ByVal flag As Integer, ByVal amount As Double, ByVal dstChk As CheckBox)
