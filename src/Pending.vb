@@ -1,33 +1,6 @@
 'Placeholders for members that an open issue writes; each throws naming that issue.
 'The issue that writes a member removes its placeholder here.
 
-Module TscPrinter
-    Public Sub openport(ByVal printerName As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub closeport()
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub clearbuffer()
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub setup(ByVal width As String, ByVal height As String, ByVal speed As String, ByVal density As String, ByVal sensor As String, ByVal vertical As String, ByVal offset As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub sendcommand(ByVal command As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub windowsfont(ByVal x As Integer, ByVal y As Integer, ByVal fontHeight As Integer, ByVal rotation As Integer, ByVal fontStyle As Integer, ByVal fontUnderline As Integer, ByVal faceName As String, ByVal content As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub barcode(ByVal x As String, ByVal y As String, ByVal type As String, ByVal height As String, ByVal readable As String, ByVal rotation As String, ByVal narrow As String, ByVal wide As String, ByVal code As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-    Public Sub printlabel(ByVal sets As String, ByVal copies As String)
-        Throw New NotImplementedException("Issue 3: Stand-ins for the modems, WMI, the label printer and Excel; the start with stand-ins")
-    End Sub
-End Module
-
 Namespace SMS.Encoder
     Public Class SMS
         Public Enum ENUM_TP_VALID_PERIOD
@@ -111,32 +84,4 @@ Partial Public Class frmUssd
             Throw New NotImplementedException("Issue 7: Vodafone Cash: the missing transfer, sweep and PIN routines")
         End Get
     End Property
-End Class
-
-Public Class frmAddCards
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmAddVCNums
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmSrvNums
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmfawrysms
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
 End Class
