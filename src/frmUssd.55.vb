@@ -170,7 +170,9 @@ L0:
 
     ''' <summary>
     ''' Runs the macro on every ticked line: the code in box 1 (txtUssd), then each filled macro box
-    ''' in turn, txtMacro1 to txtMacro16, as the next menu answer. An empty box is skipped.
+    ''' in turn, txtMacro1 to txtMacro16, as the next menu answer. An empty box is skipped. Every
+    ''' ticked line gets the code, whatever its reply box holds (SetUssdOrder would skip lines
+    ''' with a reply when ckBox is off, and its first read waits on line 1).
     ''' </summary>
     Private Sub btnMacro_Click(sender As Object, e As EventArgs) Handles btnMacro.Click
         On Error Resume Next
@@ -178,7 +180,12 @@ L0:
         lblProgress.BackColor = Color.Red
         lblProgress.Text = "Macro"
         DisableCntl()
-        SetUssdOrder(txtUssd)
+        If lblPort1.Text.Trim <> "" And chkCh1.Checked = True Then ApplyUssdCodesPC(lblPort1, txtUssd.Text.Trim, txtRet01, lblNum1)
+        If lblPort2.Text.Trim <> "" And chkCh2.Checked = True Then ApplyUssdCodesPC(lblPort2, txtUssd.Text.Trim, txtRet02, lblNum2)
+        If lblPort3.Text.Trim <> "" And chkCh3.Checked = True Then ApplyUssdCodesPC(lblPort3, txtUssd.Text.Trim, txtRet03, lblNum3)
+        If lblPort4.Text.Trim <> "" And chkCh4.Checked = True Then ApplyUssdCodesPC(lblPort4, txtUssd.Text.Trim, txtRet04, lblNum4)
+        If lblPort5.Text.Trim <> "" And chkCh5.Checked = True Then ApplyUssdCodesPC(lblPort5, txtUssd.Text.Trim, txtRet05, lblNum5)
+        If lblPort6.Text.Trim <> "" And chkCh6.Checked = True Then ApplyUssdCodesPC(lblPort6, txtUssd.Text.Trim, txtRet06, lblNum6)
         For Each MacroBox As TextBox In {txtMacro1, txtMacro2, txtMacro3, txtMacro4, txtMacro5, txtMacro6, txtMacro7, txtMacro8,
                                          txtMacro9, txtMacro10, txtMacro11, txtMacro12, txtMacro13, txtMacro14, txtMacro15, txtMacro16}
             If chkStop.Checked = True Then Exit For
