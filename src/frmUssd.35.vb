@@ -340,27 +340,27 @@ L2:
         LastGenNumber = CInt(Val(getdataFromReg("LastGenNumber")))
         ' Only empty order boxes whose row holds a code longer than 10 characters are filled.
         If txtONorder1.Text.Length = 0 And lblONmc1.Text.Length > 10 Then
-            txtONorder1.Text = LastGenNumber + 1
+            LastGenNumber += 1 : txtONorder1.Text = LastGenNumber
             UpdateCardData(lblONmc1.Text, txtONorder1.Text)
         End If
         If txtONorder2.Text.Length = 0 And lblONmc2.Text.Length > 10 Then
-            txtONorder2.Text = LastGenNumber + 1
+            LastGenNumber += 1 : txtONorder2.Text = LastGenNumber
             UpdateCardData(lblONmc2.Text, txtONorder2.Text)
         End If
         If txtONorder3.Text.Length = 0 And lblONmc3.Text.Length > 10 Then
-            txtONorder3.Text = LastGenNumber + 1
+            LastGenNumber += 1 : txtONorder3.Text = LastGenNumber
             UpdateCardData(lblONmc3.Text, txtONorder3.Text)
         End If
         If txtONorder4.Text.Length = 0 And lblONmc4.Text.Length > 10 Then
-            txtONorder4.Text = LastGenNumber + 1
+            LastGenNumber += 1 : txtONorder4.Text = LastGenNumber
             UpdateCardData(lblONmc4.Text, txtONorder4.Text)
         End If
         If txtONorder5.Text.Length = 0 And lblONmc5.Text.Length > 10 Then
-            txtONorder5.Text = LastGenNumber + 1
+            LastGenNumber += 1 : txtONorder5.Text = LastGenNumber
             UpdateCardData(lblONmc5.Text, txtONorder5.Text)
         End If
         If txtONorder6.Text.Length = 0 And lblONmc6.Text.Length > 10 Then
-            txtONorder6.Text = LastGenNumber + 1
+            LastGenNumber += 1 : txtONorder6.Text = LastGenNumber
             UpdateCardData(lblONmc6.Text, txtONorder6.Text)
         End If
         savedataToReg("LastGenNumber", LastGenNumber.ToString)
