@@ -6,14 +6,15 @@
 ' - AT+CIMI gives the IMSI; other AT commands give OK.
 ' - AT+CUSD=1,"<x>",15 (x packed GSM 7-bit hex, or plain text): OK, then the script's reply as
 '   +CUSD: 1,"<hex>",15 (packed 7-bit) or ,72 (UCS2, when the reply has a non-ASCII character);
-'   +CUSD: 2 (ending the session) when the script has none. A request starting with * or #
+'   +CUSD: 2 (ending the session) when the script has none; +CUSD: 0 (the network's last reply,
+'   ending the session) for a script line with a third field 0. A request starting with * or #
 '   opens a session; the script line for the whole session path (requests joined by ">") is
 '   tried before the one for the last request alone. AT+CUSD=2 ends the session.
 ' - AT+CMGS=<n>: "> ", then the text or PDU up to Ctrl-Z (logged as a line); +CMGS: <k>, OK.
 ' - AT+CMGL lists the SIM's stored messages (from 1) in text mode form (as after AT+CMGF=1),
 '   sender and text as UCS2 hex after AT+CSCS="UCS2"; AT+CMGD=<index>[,<flag>] removes one
 '   (all for a flag above 0).
-' Reply script lines: "<request>TAB<reply>", or "SMS TAB <sender> TAB <text>" for a stored
+' Reply script lines: "<request>TAB<reply>[TAB0]", or "SMS TAB <sender> TAB <text>" for a stored
 ' message; "\n" in a reply or text is a line break; a line without a TAB is a comment. Every
 ' command received goes to the log file, a USSD request with its text decoded after it in
 ' brackets.
@@ -26,6 +27,7 @@ Module Modem
         " !""#¤%&'()*+,-./0123456789:;<=>?¡ABCDEFGHIJKLMNOPQRSTUVWXYZÄÖÑÜ§¿abcdefghijklmnopqrstuvwxyzäöñüà"
 
     Private ReadOnly Replies As New Dictionary(Of String, String)
+    Private ReadOnly Final As New HashSet(Of String)
     Private ReadOnly Stored As New SortedDictionary(Of Integer, String())
     Private imsi As String
     Private log As StreamWriter
@@ -41,8 +43,9 @@ Module Modem
             Dim part() As String = line.Replace("\n", vbLf).Split(vbTab)
             If part.Length = 3 And part(0) = "SMS" Then
                 Stored(Stored.Count + 1) = {part(1), part(2), "REC UNREAD"}
-            ElseIf part.Length = 2 And Not Replies.ContainsKey(part(0)) Then
+            ElseIf part.Length >= 2 And Not Replies.ContainsKey(part(0)) Then
                 Replies(part(0)) = part(1)
+                If part.Length = 3 AndAlso part(2) = "0" Then Final.Add(part(0))
             End If
         Next
         output = Console.OpenStandardOutput()
@@ -127,13 +130,18 @@ Module Modem
             session &= ">" & request
         End If
         Dim reply As String = Nothing
-        If Not Replies.TryGetValue(session, reply) AndAlso Not Replies.TryGetValue(request, reply) Then
+        Dim key As String = If(Replies.ContainsKey(session), session, request)
+        If Not Replies.TryGetValue(key, reply) Then
             session = ""
             Send(vbCrLf & "+CUSD: 2" & vbCrLf)
-        ElseIf reply.Any(Function(c) AscW(c) > 127) Then
-            Send(vbCrLf & "+CUSD: 1,""" & Ucs2Hex(reply) & """,72" & vbCrLf)
+            Return
+        End If
+        Dim status As Integer = If(Final.Contains(key), 0, 1)
+        If status = 0 Then session = ""
+        If reply.Any(Function(c) AscW(c) > 127) Then
+            Send(vbCrLf & "+CUSD: " & status & ",""" & Ucs2Hex(reply) & """,72" & vbCrLf)
         Else
-            Send(vbCrLf & "+CUSD: 1,""" & Pack(reply) & """,15" & vbCrLf)
+            Send(vbCrLf & "+CUSD: " & status & ",""" & Pack(reply) & """,15" & vbCrLf)
         End If
     End Sub
 
