@@ -410,7 +410,7 @@ L1:
         DisableCntl()
 
         ClearCadsLocs()
-        ArrangVClinesCon()
+        ArrangTayerlines()
         chkCh1.Checked = True
         chkCh2.Checked = False
         chkCh3.Checked = False

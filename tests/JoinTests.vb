@@ -7,14 +7,16 @@ Imports Microsoft.Win32
 Public Class JoinTests
     Const Code1 = "1234567890123401", Code2 = "1234567890123402", Code3 = "1234567890123403"
 
-    'The form at the licence given, with line k on modem k (Vodafone colour), numbered 0100000000k and ticked.
+    'The form at the licence given as Run leaves it: line k on modem k (Vodafone colour), numbered
+    '0100000000k and ticked; the other lines unticked.
     Private Function Lines(ByVal m As Modems, ByVal count As Integer, Optional ByVal licence As Integer = 100) As frmUssd
         Dim f = Helpers.OpenForm(licence)
-        For k = 1 To count
-            CType(f.Controls.Find("lblPort" & k, True)(0), Label).Text = m.Port(k - 1)
+        For k = 1 To 6
+            CType(f.Controls.Find("chkCh" & k, True)(0), CheckBox).Checked = k <= count
+            If k > count Then Continue For
+            f.Controls.Find("lblPort" & k, True)(0).Text = m.Port(k - 1)
             f.Controls.Find("lblPort" & k, True)(0).ForeColor = Color.Red
             f.Controls.Find("lblNum" & k, True)(0).Text = "0100000000" & k
-            CType(f.Controls.Find("chkCh" & k, True)(0), CheckBox).Checked = True
         Next
         Return f
     End Function
@@ -94,5 +96,94 @@ Public Class JoinTests
         Assert.That(orders, Iz.EqualTo({"70001", "42", "43"}))
         Assert.That(last, Iz.EqualTo("43"))
         f.Hide()
+    End Sub
+
+    <Test>
+    Public Sub OnlineGetAnswersTheValueAndPinPromptsUntilTheLineHasNoBalance()
+        Using m As New Modems({"602020000000001"}, {"*9*100*5#" & vbTab & "حدد المبلغ الأقصي للشراء بكارت الدفع الالكتروني" & vbLf &
+                                                   "*9*100*5#>5" & vbTab & "ادخل رقمك السري باللغة الانجليزية لخدمة فودافون كاش" & vbLf &
+                                                   "*9*100*5#>5>1234" & vbTab & "لا يوجد رصيد كافى"})
+            Dim f = Lines(m, 1, 49)
+            f.txtOnValue.Text = "5" : f.txtPass.Text = "1234"
+            Helpers.Click(f.btnOnOut)
+            Assert.That(f.lblProgress.Text, Iz.EqualTo("Error No 77"))
+            MysqlConn.MainProgLic = 50
+            Helpers.Click(f.btnOnOut)
+            Assert.That(Sent(m, 0), Iz.EqualTo({"*9*100*5#", "5", "1234"}))
+            Assert.That(f.chkCh1.Checked, Iz.False)
+            Assert.That(f.txtRet01.Text, Does.StartWith("لا يوجد رصيد كافى للتحويل"))
+            Assert.That(f.lblProgress.Text, Iz.EqualTo("OK"))
+            f.Hide()
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TayerBalanceShowsEachLinesBalance()
+        Using m As New Modems({"602020000000001"}, {"*666*6*1234#" & vbTab & "The Balance Is 150.5 EGP"})
+            Dim f = Lines(m, 1)
+            f.txtTayerPass.Text = "1234"
+            Helpers.Click(f.btnTayerGetBal)
+            Assert.That(f.lblBal1.Text, Iz.EqualTo("150.5"))
+            Assert.That(f.chkCh1.Checked, Iz.False)
+            f.Hide()
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TayerPullAllSendsEachBalanceToTheNextMain()
+        Using m As New Modems({"602020000000001"}, {"*666*6*1234#" & vbTab & "The Balance Is 150.5 EGP" & vbLf &
+                                                   "*666*2*01000000009*150.5*1234#" & vbTab & "Transfer 150.5 to 01000000009?" & vbLf &
+                                                   "*666*2*01000000009*150.5*1234#>01000000009" & vbTab & "تمت العملية بنجاح" & vbTab & "0"})
+            Dim f = Lines(m, 1)
+            f.txtTayerPass.Text = "1234" : f.txtTayerNextMain.Text = "01000000009" : f.chbeep.Checked = False
+            Helpers.Click(f.btnTayerPullAllBals)
+            Assert.That(Sent(m, 0), Iz.EqualTo({"*666*6*1234#", "*666*2*01000000009*150.5*1234#", "01000000009"}))
+            Assert.That(f.txtRet01.Text, Does.StartWith("تمت العملية بنجاح"))
+            Assert.That(f.chkCh1.Checked, Iz.False)
+            f.Hide()
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TayerMainToNextMainSendsFromTheTayerMainLine()
+        Using m As New Modems({"602020000000001", "602020000000002"}, {"", "*666*2*01000000009*50*1234#" & vbTab & "Transfer 50 to 01000000009?" & vbLf &
+                                                                          "*666*2*01000000009*50*1234#>01000000009" & vbTab & "تمت العملية بنجاح" & vbTab & "0"})
+            Dim f = Lines(m, 2)
+            f.txtTayerPass.Text = "1234" : f.txtTayerValue.Text = "50" : f.txtTayerNextMain.Text = "01000000009" : f.lblTayerMain.Text = "01000000002"
+            Helpers.Click(f.btnTayerfromMtoN)
+            Assert.That(Sent(m, 1), Iz.EqualTo({"*666*2*01000000009*50*1234#", "01000000009"}))
+            Assert.That(Sent(m, 0), Iz.Empty)
+            Assert.That(f.lblProgress.Text, Iz.EqualTo("OK"))
+            f.Hide()
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub OcBalanceOfLines2To6LeavesTheMasterLine()
+        Using m As New Modems({"602010000000001", "602010000000002"}, {"", "#7115*81*123456#" & vbTab & "رصيد محفظتك 75.5 جنيه"})
+            Dim f = Lines(m, 2)
+            f.txtOCPass.Text = "123456" : f.lblOCMMain.Text = "01000000001"
+            Helpers.Click(f.btnOCGetBal2)
+            Assert.That(f.lblBal2.Text, Iz.EqualTo("75.5"))
+            Assert.That(Sent(m, 0), Iz.Empty)
+            f.Hide()
+        End Using
+    End Sub
+
+    'Nothing in the program writes lblMainPoints, the line the points come from: the test sets it.
+    <Test>
+    Public Sub ChargePointsTopsUpTheOtherLinesFromLineOnesCash()
+        Using m As New Modems({"602020000000001"}, {"*7000*3*01000000002*10#" & vbTab & "ادخل الرقم السري باللغة الانجليزية" & vbLf &
+                                                   "*7000*3*01000000002*10#>1234" & vbTab & "تم شحن 10 جنيه للرقم 01000000002"})
+            Dim f = Lines(m, 1)
+            f.lblNum2.Text = "01000000002" : f.chkCh2.Checked = True
+            f.lblMainPoints.Text = "01000000001" : f.lblMain.Text = "01000000001"
+            f.txtPointsValue.Text = "10" : f.txtPointsF.Text = "1" : f.txtPass.Text = "1234"
+            Helpers.Click(f.btnAutoVC_ChargePoints)
+            Assert.That(Sent(m, 0), Iz.EqualTo({"9", "*7000*3*01000000002*10#", "1234"}))
+            Assert.That(f.chkCh2.Checked, Iz.False)
+            Assert.That(f.txtRet02.Text, Does.EndWith("تم شحن بنجاح"))
+            f.Hide()
+        End Using
     End Sub
 End Class
