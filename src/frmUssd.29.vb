@@ -394,8 +394,9 @@ Err_:
 
     End Sub
     ''' <summary>
-    ''' Sends a top-up of EEs to the modem's own line. A decoded success only closes the menu with
-    ''' "9". The port is disabled only when success is matched in raw hex, and no record is written.
+    ''' Sends a top-up of EEs to the modem's own line. A decoded success closes the menu with "9" and
+    ''' counts the top-up in the line's lblChargeDoneN. The port is disabled only when success is
+    ''' matched in raw hex, and no record is written.
     ''' </summary>
     Private Sub SetUssdOrderVcashTraVXPVaryGiftTosame(Exxc As Label, EEs As Integer)
 
@@ -494,6 +495,8 @@ Again_:
                         Application.DoEvents()
                         Exit For
                     ElseIf strReply.Contains("تم شحن") Then
+                        Dim done() As Label = {Nothing, lblChargeDone1, lblChargeDone2, lblChargeDone3, lblChargeDone4, lblChargeDone5, lblChargeDone6}
+                        If LineOfPort(Exxc.Text) > 0 Then done(LineOfPort(Exxc.Text)).Text = Val(done(LineOfPort(Exxc.Text)).Text) + 1
                         arrStrServe1 = "9"
                         psEn_ = GetCommandCode(arrStrServe1)
                         selCurrentPort.WriteLine(psEn_ & vbCr)

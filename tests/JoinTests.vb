@@ -186,4 +186,27 @@ Public Class JoinTests
             f.Hide()
         End Using
     End Sub
+
+    <Test>
+    Public Sub ChainWithSelfTopUpTopsEachLineUpThenPassesTheCashOn()
+        Dim scripts = {"01000000002", "01000000003", "01000000009"}.Select(Function(n) "*7000*0*10#" & vbTab & "ادخل الرقم السري باللغة الانجليزية" & vbLf &
+            "*7000*0*10#>1234" & vbTab & "تم شحن 10 جنيه" & vbLf & "*9*7*" & n & "*100#" & vbTab & "تم تحويل 100 جنيه").ToArray()
+        Using m As New Modems({"602020000000001", "602020000000002", "602020000000003"}, scripts)
+            Dim f = Lines(m, 3)
+            f.lblMain.Text = "01000000001" : f.txtCashNextMaster.Text = "01000000009" : f.txtTransNum2.Text = "01000000008"
+            f.txtMonyMn.Text = "100" : f.txtPass.Text = "1234" : f.chkGetgift.Checked = False
+            ' Line 1 has had two of its three self top-ups, lines 2 and 3 all three.
+            f.lblChargeDone1.Text = "2" : f.lblChargeDone2.Text = "3" : f.lblChargeDone3.Text = "3"
+            Helpers.Click(f.btnAutoVC_SeresWtop)
+            Dim rdb As New cdataMysql()
+            Dim hops = rdb.QueryDatabase("select mob_number, rec_number from drv_transfer where mob_number like '0100000000_' order by id").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ">" & r(1)).ToArray()
+            rdb.DatabaseCommand("delete from drv_transfer where mob_number like '0100000000_'")
+            Assert.That(Sent(m, 0).Where(Function(x) x <> "9").Take(3), Iz.EqualTo({"*7000*0*10#", "1234", "*9*7*01000000002*100#"}))
+            Assert.That(Sent(m, 1).Concat(Sent(m, 2)).Where(Function(x) x <> "9"), Iz.EqualTo({"*9*7*01000000003*100#", "*9*7*01000000009*100#"}))
+            Assert.That(f.lblChargeDone1.Text, Iz.EqualTo("3"))
+            Assert.That(hops, Iz.EqualTo({"01000000001>01000000002", "01000000002>01000000003", "01000000003>01000000009"}))
+            Assert.That({f.lblMain.Text, f.txtCashNextMaster.Text}, Iz.EqualTo({"01000000009", ""}))
+            f.Hide()
+        End Using
+    End Sub
 End Class
