@@ -82,4 +82,31 @@ Public Class DataTests
         Assert.That(f.txtInfo.Text, Does.Not.Contain("Check Internet"))
         f.Hide()
     End Sub
+
+    'Run on two stand-in Vodafone modems, with txtWebSign ADD and then DEL.
+    <Test>
+    Public Sub RunWritesEachNumberReadToTheNumbersTableAndShowsItsCounts()
+        Dim rdb As New cdataMysql()
+        rdb.DatabaseCommand("insert into drv_nums (mob_number, Operator, eday, emonth, websign) values ('01999000011', '019', 1, 1, 'OLD')")
+        rdb.DatabaseCommand("insert into drv_topup (mob_number, trans_value) values ('01999000011', 10), ('01999000011', 15.5)")
+        rdb.DatabaseCommand("insert into drv_transfer (mob_number, trans_value) values ('01999000011', 7)")
+        Using m As New Modems({"602020000000001", "602020000000002"}, {"*878#" & vbTab & "Your number is 01999000011", "*878#" & vbTab & "Your number is 01999000012"})
+            Dim f = Helpers.OpenForm(100)
+            MysqlConn.OpenDate = Now
+            f.txtWebSign.Text = "ADD"
+            Helpers.Click(f.btnRefresh)
+            Dim added = rdb.QueryDatabase("select mob_number, eday, websign from drv_nums where mob_number like '0199900001_' order by mob_number").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
+            Dim counts = f.lblGifttotal1.Text
+            f.txtWebSign.Text = "DEL"
+            Helpers.Click(f.btnRefresh)
+            Dim left = rdb.QueryDatabase("select mob_number from drv_nums where mob_number like '0199900001_'").Rows.Count
+            For Each t In {"drv_nums", "drv_topup", "drv_transfer"}
+                rdb.DatabaseCommand("delete from " & t & " where mob_number like '0199900001_'")
+            Next
+            Assert.That(added, Iz.EqualTo({"01999000011 " & Today.Day & " ADD", "01999000012 " & Today.Day & " ADD"}))
+            Assert.That(counts, Iz.EqualTo("2-25.5-1"))
+            Assert.That(left, Iz.EqualTo(0))
+            f.Hide()
+        End Using
+    End Sub
 End Class
