@@ -214,7 +214,7 @@ Partial Public Class frmUssd
         PortCom.PortName = Exxc.Text
         If PortCom.IsOpen = False Then PortCom.Open()
 
-        lblProgress.Text = txtSend.Text & " " & GetNumberByPort(Exxc.Text)
+        lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text)
         Application.DoEvents()
 
         Dim TR_Mony As Double
@@ -371,7 +371,7 @@ L3:
         PortCom.PortName = Exxc.Text
         If PortCom.IsOpen = False Then PortCom.Open()
 
-        lblProgress.Text = txtSend.Text & " " & GetNumberByPort(Exxc.Text)
+        lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text)
         Application.DoEvents()
 
         ' The amount sent is the balance minus 2, floored. For example, 57.5 becomes 55.
@@ -420,7 +420,7 @@ L0:
 
         For mc = 0 To 19
 TryAgain:
-            lblProgress.Text = txtSend.Text & " " & GetNumberByPort(Exxc.Text) & "(" & mc & ")"
+            lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text) & "(" & mc & ")"
             Application.DoEvents()
 
             Mem1 = "#" : Mem2 = "#" : Mem3 = "#" : Mem4 = "#"
