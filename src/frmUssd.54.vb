@@ -147,9 +147,9 @@ Eror:
 
     ''' <summary>
     ''' Moves the line's normal (airtime) balance to toNum (txtTransNum2 when not given) with
-    ''' *868*2*, answering the confirmation with "1". TR_Mony 0 means the whole balance: *60# as
-    ''' GetBalVCReal reads it, less 2. The line is unticked when done or when under 5 is left, so
-    ''' the caller's passes end; with no answer it stays ticked for the next pass.
+    ''' *868*2*, answering the confirmation with "1". TR_Mony 0 means the whole balance: *60# is
+    ''' asked first and read as GetBalVCReal reads it, less 2. The line is unticked when done or
+    ''' when under 5 is left, so the caller's passes end; with no answer it stays ticked.
     ''' </summary>
     Private Sub TransferAllVodaNormBal(ByVal port As Label, Optional ByVal toNum As String = Nothing, Optional ByVal TR_Mony As Double = 0)
         Dim Info, Reply As String
@@ -158,23 +158,13 @@ Eror:
         On Error GoTo Eror
         If port.ForeColor = Color.White Then Exit Sub
         If toNum Is Nothing Then toNum = txtTransNum2.Text
-        If TR_Mony = 0 Then
-            Info = GetBalVCReal(port)
-            If Info = "#" Then Exit Sub
-            ' "E" and "G" give Val 0, so the line is unticked below.
-            TR_Mony = Int(Val(Info) - 2)
-        End If
-        If TR_Mony < 5 Then
-            OutBoxDrop(port, "لا يوجد رصيد كافى للتحويل")
-            DisablePortdonnt(port)
-            Exit Sub
-        End If
         serport.PortName = port.Text
         If (serport.IsOpen = False) Then serport.Open()
         Info = serport.ReadExisting
 StartTrans:
         ssR = ssR + 1
-        serport.WriteLine(GetCommandCode("*868*2*" & toNum & "*" & TR_Mony & "#") & Chr(13))
+        If TR_Mony = 0 Then Info = "*60#" Else Info = "*868*2*" & toNum & "*" & TR_Mony & "#"
+        serport.WriteLine(GetCommandCode(Info) & Chr(13))
         Thread.Sleep(1000)
         lblProgress.Text = "Trans " & GetNumberByPort(port.Text) & "(" & ssR & ")"
         Application.DoEvents()
@@ -184,13 +174,20 @@ StartTrans:
             If Val(txt205.Text) = 205 And Len(Info) >= 2 Then txtInfo.Text = Info & vbNewLine & txtInfo.Text
             Reply = CusdText(Info)
             If Reply <> "" Then OutBoxDrop(port, Reply)
-            If Reply.Contains("لتأكيد تحويل") Then
+            If Reply.Contains("الاساسي") Then
+                ' "الاساسي" is 7 letters; +8 also skips the separator.
+                TR_Mony = Int(Val(Reply.Substring(Reply.IndexOf("الاساسي") + 8)) - 2)
+                If TR_Mony >= 5 Then GoTo StartTrans
+                OutBoxDrop(port, "لا يوجد رصيد كافى للتحويل")
+                DisablePortdonnt(port)
+                GoTo Eror
+            ElseIf Reply.Contains("لتأكيد تحويل") Then
                 serport.WriteLine(GetCommandCode("1") & Chr(13))
                 Thread.Sleep(1000)
             ElseIf Reply.Contains("تم تحويل") Then
                 DisablePort(port)
                 GoTo Eror
-            ElseIf Reply.Contains("لا يوجد") Or Reply.Contains("لا يمكن") Then
+            ElseIf Reply.Contains("لا يوجد") Or Reply.Contains("لا يمكن") Or Reply.Contains("غير صحيح") Then
                 DisablePortdonnt(port)
                 GoTo Eror
             ElseIf Info.Contains("+CUSD: 5") Or Info.Contains("unknown") Or Info.Contains("retry operation") Or Reply.Contains("Service is currently unavailable") Then
