@@ -86,31 +86,3 @@ Partial Public Class frmUssd
         Throw New NotImplementedException("Issue 9: Orange Cash and Tayer: the missing deposit, transfer, PIN and opt-in routines")
     End Sub
 End Class
-
-Public Class frmAddCards
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmAddVCNums
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmSrvNums
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
-
-Public Class frmfawrysms
-    Inherits Form
-    Public Sub New()
-        Throw New NotImplementedException("Issue 10: The four missing forms: cards, receiving lines, service numbers, Fawry codes")
-    End Sub
-End Class
