@@ -378,12 +378,9 @@ Eror:
     Private Function chkChargedB4(ByVal index As Integer) As Boolean
         On Error GoTo L0
         Dim nums() As Label = {lblNum1, lblNum2, lblNum3, lblNum4, lblNum5, lblNum6}
-        Dim runs As DataTable = objData.QueryDatabase("SELECT mobnum, mobnum2, enums FROM vcnumsrun")
         For Each n As Label In nums
             If n.Text.Length > 10 Then
-                For Each r As DataRow In runs.Rows
-                    If Val(r("enums").ToString) = Val(txtWorkID.Text) And r("mobnum").ToString = lstNumbers.Items(index).ToString And r("mobnum2").ToString = n.Text Then Return True
-                Next
+                If objData.QueryDatabase("SELECT mobnum FROM vcnumsrun WHERE mobnum = @p0 AND mobnum2 = @p1 AND enums = @p2", lstNumbers.Items(index).ToString, n.Text, CInt(Val(txtWorkID.Text))).Rows.Count > 0 Then Return True
                 index = (index + 1) Mod lstNumbers.Items.Count
             End If
         Next
