@@ -41,8 +41,7 @@ Public Class VodafoneCashTests
         Using m = Sims("", "*9*7*01000000001*20#" & vbTab & "ادخل الرقم السري" & vbLf &
                            "*9*7*01000000001*20#>606060" & vbTab & "تم تحويل 20 جنيه. لديك 80 جنيه في رصيد حسابك")
             Dim f = Lines(3)
-            ' The master's line is left out of the read-back: nothing waits on its port.
-            f.txtMS01.Text = "01000000001" : f.txtMoneyMS2.Text = "20" : f.txtwait.Text = "1000" : f.chkCh1.Checked = False
+            f.txtMS01.Text = "01000000001" : f.txtMoneyMS2.Text = "20" : f.txtwait.Text = "1000"
             Helpers.Click(f.btnTransTo)
             Assert.That(m.Log(1), Does.Contain("[*9*7*01000000001*20#]").And.Contain("[606060]"))
             Assert.That(f.lblBal2.Text, Iz.EqualTo("80"))
@@ -54,7 +53,7 @@ Public Class VodafoneCashTests
     Public Sub PullAllSendsTheLinesBalanceLessTwo()
         Using m = Sims("", "*9*7*01000000001*50#" & vbTab & "ادخل الرقم السري")
             Dim f = Lines(3)
-            f.txtMS01.Text = "01000000001" : f.lblBal2.Text = "52.5" : f.chkCh1.Checked = False
+            f.txtMS01.Text = "01000000001" : f.lblBal2.Text = "52.5"
             Helpers.Click(f.btnTransToA)
             Assert.That(m.Log(1), Does.Contain("[*9*7*01000000001*50#]").And.Contain("[606060]"))
             f.Hide()
