@@ -60,7 +60,7 @@ Partial Public Class frmUssd
     End Sub
 
 
-    Private Sub btnGetBal_Click(sender As Object, e As EventArgs) Handles btnGetBal.Click, btnGetBal2.Click, btnGetBal2Con.Click
+    Private Sub btnGetBal_Click(sender As Object, e As EventArgs) Handles btnGetBal.Click, btnGetBal2.Click, btnGetBal2Con.Click, btnGetBal2ON.Click
         Dim I = 0
         ' This reads as (MainProgLic < 6) = True, so the function runs only when MainProgLic is 6
         ' or more.

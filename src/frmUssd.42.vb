@@ -454,7 +454,7 @@ Err_ApplyUssdCodeOCMexMaster:
     ''' Opts every checked line into the service. It runs at most 6 rounds, and stops sooner only
     ''' once every line checkbox is cleared.
     ''' </summary>
-    Private Sub btnAddCodeToTayer_Click(sender As Object, e As EventArgs)
+    Private Sub btnAddCodeToTayer_Click(sender As Object, e As EventArgs) Handles btnAddCodeToTayer.Click
         Dim c As Integer = 0
         If MainProgLic < 11 Then lblProgress.Text = "Inactive function" : Exit Sub
         If Not txtTayerPass.Text.Trim.Length = 4 Then
