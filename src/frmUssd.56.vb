@@ -24,8 +24,6 @@ Partial Public Class frmUssd
         If Not po.IsOpen Then po.Open()
         Me.lblProgress.Text = "Send " & GetNumberByPort(msPort.Text)
         Application.DoEvents()
-        ' Drains an older reply, so it is not read as the answer to this deposit.
-        inMsg = po.ReadExisting()
         AutoRes = 0
         Dim cyclesCount As Integer = 0
 restart:
@@ -361,7 +359,6 @@ L3:
         If serialPort.IsOpen = False Then serialPort.Open()
         lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text)
         Application.DoEvents()
-        OneLine = serialPort.ReadExisting()
         AutoRes = 0
         serialPort.WriteLine(GetCommandCode(UssdCommand) & vbCr)
         For iCount = 0 To 10
@@ -393,7 +390,7 @@ L3:
                     If Resp.Contains("لا يمكن") Or Resp.Contains("غير صحيح") Then Exit For
                 End If
             End If
-            If OneLine.Contains("+CME ERROR") Or OneLine.Contains("+CUSD: 5") Or OneLine.Contains("+CUSD: 2") Or OneLine.Contains("unknown") Or OneLine.Contains("retry operation") Then Exit For
+            If OneLine.Contains("+CME ERROR") Or OneLine.Contains("+CUSD: 5") Or OneLine.Contains("unknown") Or OneLine.Contains("retry operation") Then Exit For
             Application.DoEvents()
             If chkStop.Checked = True Then Exit For
         Next
