@@ -17,6 +17,7 @@ Public Class OrangeTests
         Return f
     End Function
 
+    'The agent menu's deposit of 50 to num, as the network answers the master; reply answers num.
     Private Function Deposit(ByVal num As String, ByVal reply As String) As String
         Dim p = "#114*1#>" & MsPin & ">1"
         Return "#114*1#" & vbTab & "ادخل الرقم السري" & vbLf & "#114*1#>" & MsPin & vbTab & "1: ايداع 2: سحب" & vbLf &
