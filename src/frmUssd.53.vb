@@ -30,10 +30,22 @@ Partial Public Class frmUssd
     End Sub
 
     ''' <summary>
-    ''' Puts the text, newest first, at the top of the line's reply box.
+    ''' Puts the text, newest first, at the top of the line's reply box. A card's data from Online
+    ''' Get (GEtONCode ends its session on it) also fills the line's row on tabON: the number, the
+    ''' card's 16-digit code and the value asked, which btnOnOut_Click saves; the line is then done.
     ''' </summary>
     Private Sub OutBoxDrop(ByVal port As Label, ByVal text As String)
         OutBoxDropCon(port.Text, text)
+        Dim code As String = System.Text.RegularExpressions.Regex.Match(text, "\d{16}").Value
+        Dim n As Integer = LineOfPort(port.Text)
+        If Not text.Contains("بيانات الكارت") Or code = "" Or n = 0 Then Exit Sub
+        Dim nums() As Label = {Nothing, lblONnum1, lblONnum2, lblONnum3, lblONnum4, lblONnum5, lblONnum6}
+        Dim codes() As Label = {Nothing, lblONmc1, lblONmc2, lblONmc3, lblONmc4, lblONmc5, lblONmc6}
+        Dim values() As Label = {Nothing, lblONv1, lblONv2, lblONv3, lblONv4, lblONv5, lblONv6}
+        nums(n).Text = GetNumberByPort(port.Text)
+        codes(n).Text = code
+        values(n).Text = txtOnValue.Text
+        DisablePort(port)
     End Sub
 
     ''' <summary>

@@ -99,10 +99,10 @@ Public Class JoinTests
     End Sub
 
     <Test>
-    Public Sub OnlineGetAnswersTheValueAndPinPromptsUntilTheLineHasNoBalance()
+    Public Sub OnlineGetAnswersTheValueAndPinPromptsAndSavesTheCard()
         Using m As New Modems({"602020000000001"}, {"*9*100*5#" & vbTab & "حدد المبلغ الأقصي للشراء بكارت الدفع ال" & vbLf &
                                                    "*9*100*5#>5" & vbTab & "ادخل رقمك السري باللغة الانجليزية لخدمة" & vbLf &
-                                                   "*9*100*5#>5>1234" & vbTab & "لا يوجد رصيد كافى"})
+                                                   "*9*100*5#>5>1234" & vbTab & "بيانات الكارت: 5213001122334455 صالح حتى 12/27"})
             Dim f = Lines(m, 1, 49)
             f.txtOnValue.Text = "5" : f.txtPass.Text = "1234"
             Helpers.Click(f.btnOnOut)
@@ -112,6 +112,10 @@ Public Class JoinTests
             Assert.That(Sent(m, 0), Iz.EqualTo({"*9*100*5#", "5", "1234"}))
             Assert.That(f.chkCh1.Checked, Iz.False)
             Assert.That(f.lblProgress.Text, Iz.EqualTo("OK"))
+            Dim saved = Helpers.LocalDb().QueryDatabase("SELECT ecode, f1 FROM cashyou WHERE enum = '5213001122334455'")
+            Assert.That(saved.Rows.Count, Iz.EqualTo(1))
+            Assert.That({saved.Rows(0)(0), saved.Rows(0)(1)}, Iz.EqualTo({f.lblNum1.Text, "5"}))
+            Helpers.LocalDb().DatabaseCommand("DELETE FROM cashyou WHERE enum = '5213001122334455'")
             f.Hide()
         End Using
     End Sub

@@ -127,9 +127,17 @@ Public Class OrangeTests
     'The ON tab's button runs the Vodafone Cash balance job, under its licence gate (6).
     <Test>
     Public Sub VodafoneBalanceOnTheOnTabRunsTheBalanceJob()
-        Dim f = Helpers.OpenForm(5)
-        Helpers.Click(f.btnGetBal2ON)
-        Assert.That(f.lblProgress.Text, Iz.EqualTo("Inactive function"))
-        f.Hide()
+        Using m As New Modems({"602020000000001"}, {"*9*13#" & vbTab & "رصيد حسابك الحالي 125.50 جنيه"})
+            Dim f = Helpers.OpenForm(5)
+            Helpers.Click(f.btnGetBal2ON)
+            Assert.That(f.lblProgress.Text, Iz.EqualTo("Inactive function"))
+            f.Hide()
+            f = Helpers.OpenForm(6)
+            f.chkCh2.Checked = False : f.chkCh3.Checked = False : f.chkCh4.Checked = False : f.chkCh5.Checked = False : f.chkCh6.Checked = False
+            f.lblPort1.Text = m.Port(0) : f.lblPort1.ForeColor = Color.Red : f.lblNum1.Text = "01000000001" : f.chkCh1.Checked = True
+            Helpers.Click(f.btnGetBal2ON)
+            Assert.That(f.lblBal1.Text, Iz.EqualTo("125.5"))
+            f.Hide()
+        End Using
     End Sub
 End Class

@@ -6,7 +6,8 @@
 ' - AT+CIMI gives the IMSI; other AT commands give OK.
 ' - AT+CUSD=1,"<x>",15 (x packed GSM 7-bit hex, or plain text): OK, then the script's reply as
 '   +CUSD: 1,"<hex>",15 (packed 7-bit) or ,72 (UCS2, when the reply has a non-ASCII character);
-'   +CUSD: 2 (ending the session) when the script has none; +CUSD: 0 (the network's last reply,
+'   +CUSD: 2 (ending the session) when the script has none (nothing for an answer that no open
+'   session awaits); +CUSD: 0 (the network's last reply,
 '   ending the session) for a script line with a third field 0. A request starting with * or #
 '   opens a session; the script line for the whole session path (requests joined by ">") is
 '   tried before the one for the last request alone. AT+CUSD=2 ends the session.
@@ -132,6 +133,11 @@ Module Modem
         Dim reply As String = Nothing
         Dim key As String = If(Replies.ContainsKey(session), session, request)
         If Not Replies.TryGetValue(key, reply) Then
+            ' A menu answer with no menu open goes nowhere: the network sends nothing back.
+            If session = request And Not (request.StartsWith("*") Or request.StartsWith("#")) Then
+                session = ""
+                Return
+            End If
             session = ""
             Send(vbCrLf & "+CUSD: 2" & vbCrLf)
             Return
