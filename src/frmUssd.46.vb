@@ -259,7 +259,7 @@ L1:
     ''' A single handler for many mode checkboxes. setcheckSatus rebuilds the summary from scratch,
     ''' so the order of events does not matter.
     ''' </summary>
-    Private Sub ckbtnOCMAuto_CheckedChanged(sender As Object, e As EventArgs) Handles chAutoGooo.CheckedChanged, chAutoGooo2.CheckedChanged, chkAutoTransferNrm.CheckedChanged, chkAutoTransferCash.CheckedChanged, ckOCEditPass.CheckedChanged, ckbtnOCTopup.CheckedChanged, ckbtnOCSeries.CheckedChanged, ckbtnOCTransferAll.CheckedChanged, ckbtnOCGiftsCheck.CheckedChanged, ckbtnOCGiftsCheckConf.CheckedChanged, ckbtnOCApply58.CheckedChanged, ckbtnOCMSerieAccept.CheckedChanged, ckbtnTrans100.CheckedChanged, ckbtnTrans1000.CheckedChanged, ckbtnTranstop.CheckedChanged, ckbtnGetNormalBal.CheckedChanged, ckbtnVodaAuto365.CheckedChanged, ckbtnOCMAuto.CheckedChanged, ckbtnVodaCashFreeTransfer.CheckedChanged
+    Private Sub ckbtnOCMAuto_CheckedChanged(sender As Object, e As EventArgs) Handles chAutoGooo.CheckedChanged, chAutoGooo2.CheckedChanged, chkAutoTransferNrm.CheckedChanged, chkAutoTransferCash.CheckedChanged, ckOCEditPass.CheckedChanged, ckbtnOCTopup.CheckedChanged, ckbtnOCSeries.CheckedChanged, ckbtnOCTransferAll.CheckedChanged, ckbtnOCGiftsCheck.CheckedChanged, ckbtnOCGiftsCheckConf.CheckedChanged, ckbtnOCApply58.CheckedChanged, ckbtnOCMSerieAccept.CheckedChanged, ckbtnTrans100.CheckedChanged, ckbtnTrans1000.CheckedChanged, ckbtnTranstop.CheckedChanged, ckbtnGetNormalBal.CheckedChanged, ckbtnVodaAuto365.CheckedChanged, ckbtnOCMAuto.CheckedChanged, ckbtnVodaCashFreeTransfer.CheckedChanged, ckbtnOCMSeries.CheckedChanged, ckbtnOCGetBal.CheckedChanged, ckbtnMacro.CheckedChanged, ckbtnOCFreeTransfer.CheckedChanged
         setcheckSatus()
     End Sub
     ''' <summary>

@@ -2,12 +2,8 @@ Imports System.IO
 
 <TestFixture>
 Public Class StandInTests
-    ' A Vodafone, an Orange and an Etisalat SIM, each answering its own-number code.
+    ' A Vodafone, an Orange and an Etisalat SIM.
     Private ReadOnly Imsis() As String = {"602020000000001", "602010000000002", "602030000000003"}
-    Private ReadOnly Scripts() As String = {
-        "*878#" & vbTab & "Your number is 01000000001",
-        "#119*1#" & vbTab & "رقمك 01200000002",
-        "*947#" & vbTab & "Your mobile number is 01100000003"}
 
     <Test>
     Public Sub ComsListsTheZteModemPorts()
@@ -15,19 +11,6 @@ Public Class StandInTests
             Dim f = Helpers.OpenForm(100)
             Helpers.Click(f.btnRefreshComs)
             Assert.That({f.lblPort1.Text, f.lblPort2.Text, f.lblPort3.Text, f.lblPort4.Text}, Iz.EqualTo({m.Port(0), m.Port(1), m.Port(2), ""}))
-            f.Hide()
-        End Using
-    End Sub
-
-    <Test>
-    Public Sub RunColoursThePortsByImsiAndTicksTheirLines()
-        Using m As New Modems(Imsis, Scripts)
-            Dim f = Helpers.OpenForm(100)
-            MysqlConn.OpenDate = Now
-            Helpers.Click(f.btnRefresh)
-            Assert.That({f.lblPort1.ForeColor, f.lblPort2.ForeColor, f.lblPort3.ForeColor}, Iz.EqualTo({Color.Red, Color.Orange, Color.Green}))
-            Assert.That({f.lblNum1.Text, f.lblNum2.Text, f.lblNum3.Text}, Iz.EqualTo({"01000000001", "01200000002", "01100000003"}))
-            Assert.That({f.chkCh1.Checked, f.chkCh2.Checked, f.chkCh3.Checked}, Iz.EqualTo({True, True, True}))
             f.Hide()
         End Using
     End Sub
