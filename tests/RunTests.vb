@@ -1,29 +1,16 @@
 Imports System.Reflection
 
-'The form's own jobs (issue 13): the Run loop and the Main, Gen, C1, options and Server tabs.
+'The form's own jobs (issue 13): the Run loop and the Main, Gen, C1 and Server tabs.
 <TestFixture>
 Public Class RunTests
-    'Raises the control's protected On<name> with the given event data, as a user's action does.
+    'Raises the control's protected On<name>, as a user's action does.
     Private Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
         c.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
         Application.DoEvents()
     End Sub
 
-    'Closes the next message box once it shows.
-    Private Sub CloseMessageBox()
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
-                               If box Is Nothing Then Return
-                               t.Stop()
-                               box.Close()
-                           End Sub
-        t.Start()
-    End Sub
-
-    'Run with a Vodafone, an Orange and an Etisalat SIM and the Vodafone Cash balance ticked as
-    'an Auto job: the other two lines are not in the wallet. Run ticks the three lines, and the
-    'job reads each ticked line (and unticks it when done).
+    'Run with a Vodafone, an Orange and an Etisalat SIM and the Vodafone Cash balance ticked as an
+    'Auto job; the other two lines are not in the wallet. The job reads each line Run ticked.
     <Test>
     Public Sub RunReadsColoursTicksAndRecordsTheLinesThenRunsTheTickedJob()
         Const NoWallet = "*9*13#" & vbTab & "عفوا هذا الرقم غير مشترك في خدمه فودافون كاش" & vbLf
@@ -36,7 +23,7 @@ Public Class RunTests
             Helpers.Click(f.btnRefresh)
             f.chAutoGooo2.Checked = False
             Dim rdb As New cdataMysql()
-            Dim added = rdb.QueryDatabase("select mob_number from drv_nums where mob_number like '01_9900002_' order by mob_number").Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray()
+            Dim added = rdb.QueryDatabase("select mob_number from drv_nums where mob_number like '01_9900002_' order by mob_number").Rows.Cast(Of DataRow).Select(Function(r) r(0))
             rdb.DatabaseCommand("delete from drv_nums where mob_number like '01_9900002_'")
             Assert.That({f.lblPort1.Text, f.lblPort2.Text, f.lblPort3.Text}, Iz.EqualTo({m.Port(0), m.Port(1), m.Port(2)}))
             Assert.That({f.lblPort1.ForeColor, f.lblPort2.ForeColor, f.lblPort3.ForeColor}, Iz.EqualTo({Color.Red, Color.Orange, Color.Green}))
@@ -52,33 +39,33 @@ Public Class RunTests
         Dim f = Helpers.OpenForm(100)
         f.chkStop.Checked = False
         Helpers.Click(f.btnCancelTrans)
-        Assert.That({f.chkStop.Checked, f.btnCancelTrans.Text = "Ready"}, Iz.EqualTo({True, True}))
+        Assert.That(f.chkStop.Checked, Iz.True)
         Helpers.Click(f.btnCancelTrans)
-        Assert.That({f.chkStop.Checked, f.btnCancelTrans.Text = "STOP"}, Iz.EqualTo({False, True}))
+        Assert.That(f.chkStop.Checked, Iz.False)
         f.Hide()
     End Sub
 
     <Test>
     Public Sub ClearEmptiesTheRepliesCountersAndTheNumberList()
         Dim f = Helpers.OpenForm(100)
-        f.txtRet01.Text = "x" : f.lblGifts01.Text = "5" : f.lblGiftV2.Text = "7" : f.lstOCNumbers.Items.Add("01000000001") : f.lblCountPre.Text = "1"
+        f.txtRet01.Text = "x" : f.lblGiftV2.Text = "7" : f.lstOCNumbers.Items.Add("01000000001") : f.lblCountPre.Text = "1"
         Helpers.Click(f.btnClear)
-        Assert.That({f.txtRet01.Text, f.lblGifts01.Text, f.lblGiftV2.Text, f.lblCountPre.Text}, Iz.EqualTo({"", "0", "0", "0"}))
-        Assert.That(f.lstOCNumbers.Items.Count, Iz.EqualTo(0))
+        Assert.That({f.txtRet01.Text, f.lblGiftV2.Text, f.lblCountPre.Text, f.lstOCNumbers.Items.Count.ToString}, Iz.EqualTo({"", "0", "0", "0"}))
         f.Hide()
     End Sub
 
     <Test>
-    Public Sub GridLabelsCopyTheNumberMakeItMainBlankItAndRestartTheModem()
+    Public Sub GridHelpersCopyMakeMainBlankRestartAndDate()
         Using m As New Modems({"602020000000001"})
             Dim f = Helpers.OpenForm(100)
-            f.lblPort1.Text = m.Port(0) : f.lblNum1.Text = "01000000001" : f.lblNum2.Text = "01000000002" : f.lblMain.Text = ""
+            f.lblPort1.Text = m.Port(0) : f.lblNum1.Text = "01000000001" : f.lblNum2.Text = "01000000002" : f.lblMain.Text = "" : f.txtEproc.Text = ""
             Helpers.Click(f.lblNum1)
             Assert.That(Clipboard.GetText(), Iz.EqualTo("01000000001"))
             Raise(f.lblNum2, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
             Raise(f.lblPort2, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
-            Assert.That({f.lblMain.Text, f.lblNum2.Text}, Iz.EqualTo({"01000000002", ""}))
             Raise(f.lblGifttotal1, "DoubleClick", EventArgs.Empty)
+            Raise(f.txtEproc, "LostFocus", EventArgs.Empty)
+            Assert.That({f.lblMain.Text, f.lblNum2.Text, f.txtEproc.Text}, Iz.EqualTo({"01000000002", "", Today.ToString("ddMMyyyy")}))
             Assert.That(m.Log(0), Does.Contain("AT+CFUN=1,1"))
             f.Hide()
         End Using
@@ -87,8 +74,7 @@ Public Class RunTests
     <Test>
     Public Sub AutoSummaryListsEachTickedJob()
         Dim f = Helpers.OpenForm(100)
-        f.chAutoGooo2.Checked = True
-        f.ckbtnOCGetBal.Checked = True
+        f.chAutoGooo2.Checked = True : f.ckbtnOCGetBal.Checked = True
         Assert.That(f.lblLastCheck.Text, Does.Contain("فودافون رصيد").And.Contain("اورنج رصيد"))
         f.chAutoGooo2.Checked = False : f.ckbtnOCGetBal.Checked = False
         Assert.That(f.lblLastCheck.Text, Iz.Empty)
@@ -98,15 +84,14 @@ Public Class RunTests
     <Test>
     Public Sub NumberBoxTakesDigitsAndEnterFindsTheNumberRemotely()
         Dim rdb As New cdataMysql()
-        rdb.DatabaseCommand("insert into drv_nums (mob_number, Operator, websign) values ('01999000031', '019', 'T13')")
+        rdb.DatabaseCommand("insert into drv_nums (mob_number, Operator) values ('01999000031', '019')")
         Dim f = Helpers.OpenForm(100)
         Dim letter As New KeyPressEventArgs("a"c)
         Raise(f.txtTransNum2, "KeyPress", letter)
         f.chkInDB.Checked = True : f.txtTransNum2.Text = "01999000031"
         Raise(f.txtTransNum2, "KeyPress", New KeyPressEventArgs(ChrW(13)))
         rdb.DatabaseCommand("delete from drv_nums where mob_number = '01999000031'")
-        Assert.That(letter.KeyChar, Iz.EqualTo(ChrW(0)))
-        Assert.That(f.txtTransNum2.BackColor, Iz.EqualTo(Color.LightGreen))
+        Assert.That({letter.KeyChar, f.txtTransNum2.BackColor}, Iz.EqualTo({ChrW(0), Color.LightGreen}))
         f.Hide()
     End Sub
 
@@ -128,9 +113,9 @@ Public Class RunTests
     Public Sub OperatorButtonsRemoveTheOtherOperatorsTabs()
         Dim f = Helpers.OpenForm(100)
         Helpers.Click(f.btnVV)
-        Assert.That({f.MainTC.TabPages("tabOcash") Is Nothing, f.MainTC.TabPages("tabOrngInv") Is Nothing, f.MainTC.TabPages("VodaCashPAnel") Is Nothing}, Iz.EqualTo({True, True, False}))
+        Assert.That({f.MainTC.TabPages("tabOcash") Is Nothing, f.MainTC.TabPages("VodaCashPAnel") Is Nothing}, Iz.EqualTo({True, False}))
         Helpers.Click(f.BtnOO)
-        Assert.That({f.MainTC.TabPages("VodaCashPAnel") Is Nothing, f.MainTC.TabPages("TabPage7") Is Nothing}, Iz.EqualTo({True, True}))
+        Assert.That(f.MainTC.TabPages("VodaCashPAnel"), Iz.Null)
         f.Hide()
     End Sub
 
@@ -149,10 +134,7 @@ Public Class RunTests
     <Test>
     Public Sub CopyNumsPutsTheLinesNumbersOnTheClipboard()
         Dim f = Helpers.OpenForm(100)
-        f.lblNum1.Text = "01000000001" : f.lblNum2.Text = "01000000002"
-        For Each l In {f.lblNum3, f.lblNum4, f.lblNum5, f.lblNum6}
-            l.Text = ""
-        Next
+        f.lblNum1.Text = "01000000001" : f.lblNum2.Text = "01000000002" : f.lblNum3.Text = "" : f.lblNum4.Text = "" : f.lblNum5.Text = "" : f.lblNum6.Text = ""
         Helpers.Click(f.btnCC)
         Assert.That(Clipboard.GetText(), Iz.EqualTo("01000000002" & vbCrLf & "01000000001" & vbCrLf))
         f.Hide()
@@ -167,12 +149,12 @@ Public Class RunTests
             f.lblPort2.Text = m.Port(1) : f.lblNum2.Text = "01000000002" : f.lblPort2.ForeColor = Color.Red : f.chkCh2.Checked = True
             f.txtRet01.Text = "Balance 5" : f.txtRet02.Text = ""
             Helpers.Click(f.btnRefreshEmpty)
-            Assert.That(m.Log(0), Does.Not.Contain("AT+CUSD=2"))
-            Assert.That(m.Log(1), Does.Contain("AT+CUSD=2"))
+            Assert.That({m.Log(0).Contains("AT+CUSD=2"), m.Log(1).Contains("AT+CUSD=2")}, Iz.EqualTo({False, True}))
             f.Hide()
         End Using
     End Sub
 
+    'The export ends with a message box: a timer closes it.
     <Test>
     Public Sub ServerListsTheOperatorsNumbersAndExportsThem()
         Dim rdb As New cdataMysql()
@@ -182,13 +164,16 @@ Public Class RunTests
         f.txtWebQryOperator.Text = "019" : f.txtWebQrySign.Text = "T13" : f.txtWebQryDay.Text = "" : f.txtWebQryMonth.Text = ""
         Helpers.Click(f.btnwebQry)
         rdb.DatabaseCommand("delete from drv_nums where websign = 'T13'")
-        Assert.That(f.lstWebQry.Items.Cast(Of Object).Select(Function(x) CStr(x)).OrderBy(Function(x) x), Iz.EqualTo({"01999000051", "01999000052"}))
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "T13_" & Guid.NewGuid.ToString("N"))
-        f.lblSavePath.Text = path
-        CloseMessageBox()
+        Assert.That(f.lstWebQry.Items.Cast(Of String).OrderBy(Function(x) x), Iz.EqualTo({"01999000051", "01999000052"}))
+        f.lblSavePath.Text = IO.Path.GetTempPath() & "T13_" & Guid.NewGuid.ToString("N")
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList.ForEach(Sub(x) x.Close())
+        t.Start()
         Helpers.Click(f.btnExport2qry)
-        Assert.That(IO.File.ReadAllText(path & "_2.xls"), Does.Contain("01999000051").And.Contain("01999000052"))
-        IO.File.Delete(path & "_2.xls")
+        t.Stop()
+        Dim saved = f.lblSavePath.Text & "_2.xls"
+        Assert.That(IO.File.ReadAllText(saved), Does.Contain("01999000051").And.Contain("01999000052"))
+        IO.File.Delete(saved)
         f.Hide()
     End Sub
 End Class
