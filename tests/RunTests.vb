@@ -35,11 +35,13 @@ Public Class RunTests
     End Sub
 
     <Test>
-    Public Sub StopTogglesTheStopBox()
+    Public Sub StopTogglesTheStopBoxThatKeepsRunFromStarting()
         Dim f = Helpers.OpenForm(100)
         f.chkStop.Checked = False
         Helpers.Click(f.btnCancelTrans)
-        Assert.That(f.chkStop.Checked, Iz.True)
+        f.lblNum1.Text = "01000000001"
+        Helpers.Click(f.btnRefresh)
+        Assert.That({f.chkStop.Checked, f.lblNum1.Text = "01000000001"}, Iz.EqualTo({True, True}))
         Helpers.Click(f.btnCancelTrans)
         Assert.That(f.chkStop.Checked, Iz.False)
         f.Hide()
