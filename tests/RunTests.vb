@@ -156,7 +156,7 @@ Public Class RunTests
         End Using
     End Sub
 
-    'The export ends with a message box: a timer closes it.
+    'Save As asks for the file and the export ends with a message box: a timer answers both.
     <Test>
     Public Sub ServerListsTheOperatorsNumbersAndExportsThem()
         Dim rdb As New cdataMysql()
@@ -167,10 +167,10 @@ Public Class RunTests
         Helpers.Click(f.btnwebQry)
         rdb.DatabaseCommand("delete from drv_nums where websign = 'T13'")
         Assert.That(f.lstWebQry.Items.Cast(Of String).OrderBy(Function(x) x), Iz.EqualTo({"01999000051", "01999000052"}))
-        f.lblSavePath.Text = IO.Path.GetTempPath() & "T13_" & Guid.NewGuid.ToString("N")
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList.ForEach(Sub(x) x.Close())
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList.ForEach(Sub(x) x.AcceptButton.PerformClick())
         t.Start()
+        Helpers.Click(f.btnSaveASqry)
         Helpers.Click(f.btnExport2qry)
         t.Stop()
         Dim saved = f.lblSavePath.Text & "_2.xls"
