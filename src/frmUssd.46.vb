@@ -469,7 +469,7 @@ L2:
         ElseIf lblNum2.Text.Trim.Substring(0, 3) = "010" Then
             btnTal2aGetBal.Enabled = False
             GetBalVC(lblPort2)
-            lblBal1.Text = GetBalVCX(lblPort2)
+            lblBal2.Text = GetBalVCX(lblPort2)
             Application.DoEvents()
         End If
 

@@ -169,20 +169,20 @@ Partial Public Class frmUssd
         Application.DoEvents()
         If chkStop.Checked = True Then Exit Sub
         If ckUseNextMain.Checked = True Then
-            lblMain.Text = txtCashNextMaster.Text
-            txtCashNextMaster.Text = ""
+            lblMainEC.Text = txtCashNextMasterEC.Text
+            txtCashNextMasterEC.Text = ""
             Application.DoEvents()
         Else
             If lblNum6.Text <> "" Then
-                lblMain.Text = lblNum6.Text
+                lblMainEC.Text = lblNum6.Text
             ElseIf lblNum5.Text <> "" Then
-                lblMain.Text = lblNum5.Text
+                lblMainEC.Text = lblNum5.Text
             ElseIf lblNum4.Text <> "" Then
-                lblMain.Text = lblNum4.Text
+                lblMainEC.Text = lblNum4.Text
             ElseIf lblNum3.Text <> "" Then
-                lblMain.Text = lblNum3.Text
+                lblMainEC.Text = lblNum3.Text
             ElseIf lblNum2.Text <> "" Then
-                lblMain.Text = lblNum2.Text
+                lblMainEC.Text = lblNum2.Text
             Else
                 Application.DoEvents()
             End If

@@ -741,7 +741,7 @@ Step0:
         If lblNum2.Text.Trim <> "" And chkCh2.Checked = True And chkCh1.Checked = True Then
             ' The target's checkbox is passed along with the call. The amount is re-read from the
             ' textbox on every call, so editing it mid-run changes later transfers.
-            ApplyUssdCodeEC_Mex(lblPort1, lblNum2.Text.Trim, Val(txtMonyMnEC.Text), TempCheck, chkCh2)
+            ApplyUssdCodeEC_Mex(lblPort1, lblNum2.Text.Trim, Val(txtMonyMnEC.Text), chkCh2, TempCheck)
         End If
         Application.DoEvents()
 
@@ -750,7 +750,7 @@ Step0:
             GoTo Step1
         End If
         If lblNum3.Text.Trim <> "" And chkCh3.Checked = True And chkCh1.Checked = True Then
-            ApplyUssdCodeEC_Mex(lblPort1, lblNum3.Text.Trim, Val(txtMonyMnEC.Text), TempCheck, chkCh3)
+            ApplyUssdCodeEC_Mex(lblPort1, lblNum3.Text.Trim, Val(txtMonyMnEC.Text), chkCh3, TempCheck)
         End If
         Application.DoEvents()
 
@@ -759,7 +759,7 @@ Step0:
             GoTo Step1
         End If
         If lblNum4.Text.Trim <> "" And chkCh4.Checked = True And chkCh1.Checked = True Then
-            ApplyUssdCodeEC_Mex(lblPort1, lblNum4.Text.Trim, Val(txtMonyMnEC.Text), TempCheck, chkCh4)
+            ApplyUssdCodeEC_Mex(lblPort1, lblNum4.Text.Trim, Val(txtMonyMnEC.Text), chkCh4, TempCheck)
             Application.DoEvents()
 
         End If
@@ -769,7 +769,7 @@ Step0:
         End If
         Application.DoEvents()
         If lblNum5.Text.Trim <> "" And chkCh5.Checked = True And chkCh1.Checked = True Then
-            ApplyUssdCodeEC_Mex(lblPort1, lblNum5.Text.Trim, Val(txtMonyMnEC.Text), TempCheck, chkCh5)
+            ApplyUssdCodeEC_Mex(lblPort1, lblNum5.Text.Trim, Val(txtMonyMnEC.Text), chkCh5, TempCheck)
             Application.DoEvents()
 
         End If
@@ -778,7 +778,7 @@ Step0:
         End If
         Application.DoEvents()
         If lblNum6.Text.Trim <> "" And chkCh6.Checked = True And chkCh1.Checked = True Then
-            ApplyUssdCodeEC_Mex(lblPort1, lblNum6.Text.Trim, Val(txtMonyMnEC.Text), TempCheck, chkCh6)
+            ApplyUssdCodeEC_Mex(lblPort1, lblNum6.Text.Trim, Val(txtMonyMnEC.Text), chkCh6, TempCheck)
             Application.DoEvents()
 
         End If
