@@ -563,7 +563,7 @@ vcTransDe:
     ''' Packs the filled lines to the front. Each empty slot from 1 to 5 takes the highest filled
     ''' slot above it, stopping at the first gap with nothing above. For example, with slots 1, 3
     ''' and 6 filled, slot 2 takes 6 and slot 4 finds nothing, leaving slots 1 to 3 filled and
-    ''' lblCorrectNumber at 3. The lblMainCon line is then moved to slot 1, as in ArrangVClines.
+    ''' lblCorrectNumber at 3. The lblMain line is then moved to slot 1, as in ArrangVClines.
     ''' </summary>
     Private Sub ArrangVClinesCon()
         Dim xy As Integer
@@ -615,33 +615,33 @@ L0:
         SetTrueNumber()
 
         If lblNum1.Text.Trim <> "" Then
-            If lblNum1.Text <> lblMainCon.Text Then
+            If lblNum1.Text <> lblMain.Text Then
                 If lblNum6.Text.Trim <> "" Then
-                    If lblNum6.Text = lblMainCon.Text Then
+                    If lblNum6.Text = lblMain.Text Then
                         EXchanel(1, 6)
                     End If
                 End If
                 '=========================
                 If lblNum5.Text.Trim <> "" Then
-                    If lblNum5.Text = lblMainCon.Text Then
+                    If lblNum5.Text = lblMain.Text Then
                         EXchanel(1, 5)
                     End If
                 End If
                 '=============================
                 If lblNum4.Text.Trim <> "" Then
-                    If lblNum4.Text = lblMainCon.Text Then
+                    If lblNum4.Text = lblMain.Text Then
                         EXchanel(1, 4)
                     End If
                 End If
                 '=================================
                 If lblNum3.Text.Trim <> "" Then
-                    If lblNum3.Text = lblMainCon.Text Then
+                    If lblNum3.Text = lblMain.Text Then
                         EXchanel(1, 3)
                     End If
                 End If
                 '=============================
                 If lblNum2.Text.Trim <> "" Then
-                    If lblNum2.Text = lblMainCon.Text Then
+                    If lblNum2.Text = lblMain.Text Then
                         EXchanel(1, 2)
                     End If
                 End If

@@ -521,7 +521,7 @@ OutOfLOOP:
     ''' The clicked label's own text becomes the forced amount. sender.text is late-bound and needs
     ''' Option Strict Off.
     ''' </summary>
-    Private Sub lbl05_Click(sender As Object, e As EventArgs) Handles lbl05.Click
+    Private Sub lbl05_Click(sender As Object, e As EventArgs) Handles lbl05.Click, lbl10.Click, lbl20.Click, lbl30.Click, lbl50.Click, lbl100.Click
         txtVCForceMony.Text = sender.text
     End Sub
 End Class
