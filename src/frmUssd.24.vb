@@ -312,6 +312,7 @@ ReReadFromPort:
                             Application.DoEvents()
                             GoTo ReReadFromPort
                         ElseIf TMon.Contains("تم دفع مبلغ") Then
+                            AddOrangeBalTrans(GetNumberByPort(Exxc.Text), TR_Mony)
                             DisablePort(Exxc)
                             Application.DoEvents()
                             Exit For

@@ -344,29 +344,29 @@ STOKimg0:
         End If
 
         If lblNum1.Text.Trim <> "" And chkCh1.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort1, txtOCchargeNum1.Text, CMDCg)
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort1, txtOCchargeNum1.Text, Val(lblGiftV1.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal1.Text)) - Val(txtOCTransferSub.Text))), 0))
             ' Whenever the call leaves a channel unchecked, the pass count restarts from zero, so
             ' the pass limit is counted from the last channel that finished.
             If chkCh1.Checked = False Then CMDcount = 0
         End If
         If lblNum2.Text.Trim <> "" And chkCh2.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort2, txtOCchargeNum2.Text, CMDCg)
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort2, txtOCchargeNum2.Text, Val(lblGiftV2.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal2.Text)) - Val(txtOCTransferSub.Text))), 0))
             If chkCh2.Checked = False Then CMDcount = 0
         End If
         If lblNum3.Text.Trim <> "" And chkCh3.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort3, txtOCchargeNum3.Text, CMDCg)
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort3, txtOCchargeNum3.Text, Val(lblGiftV3.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal3.Text)) - Val(txtOCTransferSub.Text))), 0))
             If chkCh3.Checked = False Then CMDcount = 0
         End If
         If lblNum4.Text.Trim <> "" And chkCh4.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort4, txtOCchargeNum4.Text, CMDCg)
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort4, txtOCchargeNum4.Text, Val(lblGiftV4.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal4.Text)) - Val(txtOCTransferSub.Text))), 0))
             If chkCh4.Checked = False Then CMDcount = 0
         End If
         If lblNum5.Text.Trim <> "" And chkCh5.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort5, txtOCchargeNum5.Text, CMDCg)
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort5, txtOCchargeNum5.Text, Val(lblGiftV5.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal5.Text)) - Val(txtOCTransferSub.Text))), 0))
             If chkCh5.Checked = False Then CMDcount = 0
         End If
         If lblNum6.Text.Trim <> "" And chkCh6.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort6, txtOCchargeNum6.Text, CMDCg)
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort6, txtOCchargeNum6.Text, Val(lblGiftV6.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal6.Text)) - Val(txtOCTransferSub.Text))), 0))
             If chkCh6.Checked = False Then CMDcount = 0
         End If
         If chkStop.Checked = True Then

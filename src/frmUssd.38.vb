@@ -308,7 +308,7 @@ L1:
         AutoRes = 0
         resp = WritePortX.ReadExisting
         Dim strClPWD As String
-        strClPWD = "#7115*31*" & txtOCPass.Text & "*2*" & Etransnumberto & "*" & EEvaltocharge & "*1*1#"
+        strClPWD = "#7115*31*" & txtOCPassMaster.Text & "*2*" & Etransnumberto & "*" & EEvaltocharge & "*1*1#"
         Str5991 = encoding_mod.GetCommandCode(strClPWD)
         WritePortX.WriteLine(Str5991 & vbCr)
         System.Threading.Thread.Sleep(1000)

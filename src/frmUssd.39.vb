@@ -509,9 +509,8 @@ L3:
     End Function
 
     ''' <summary>
-    ''' Transfers only from the line on port 1 to txtOCNextMain. lblOCMain is checked for length
-    ''' only. The password must be six characters, the amount at least 5, and both numbers eleven
-    ''' characters.
+    ''' Transfers only from the lblOCMain line, moved to port 1, to txtOCNextMain. The password
+    ''' must be six characters, the amount at least 5, and both numbers eleven characters.
     ''' </summary>
     Private Sub btnOCfromMtoN_Click(sender As Object, e As EventArgs) Handles btnOCfromMtoN.Click
         ' With On Error Resume Next, a failing call here is skipped and the loop goes on.
@@ -550,7 +549,7 @@ L3:
                         ' chkStop, or 26 attempts, when ch01 passes 25.
                         Call DisableCntl()
                         Call ClearCadsLocs()
-                        Call ArrangVClinesCon()
+                        Call ArrangOClines()
                         chkCh1.Checked = True
                         chkCh2.Checked = False
                         chkCh3.Checked = False

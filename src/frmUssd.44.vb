@@ -382,19 +382,19 @@ L2:
                 lblProgress.Text = "تحويل اورنج كاش "
                 ' Every transfer leaves through lblPort1 toward the numbers in slots 2 to 6. Slot
                 ' 1 is never a target.
-                If lblNum2.Text.Trim <> "" And chkCh2.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum2.Text, chkCh2, 1, Val(txtOCValue.Text)) : Application.DoEvents()
+                If lblNum2.Text.Trim <> "" And chkCh2.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum2.Text, chkCh2, 0, Val(txtOCValue.Text)) : Application.DoEvents()
                 Application.DoEvents()
                 If chkStop.Checked = True Then Exit While
-                If lblNum3.Text.Trim <> "" And chkCh3.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum3.Text, chkCh3, 1, Val(txtOCValue.Text)) : Application.DoEvents()
+                If lblNum3.Text.Trim <> "" And chkCh3.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum3.Text, chkCh3, 0, Val(txtOCValue.Text)) : Application.DoEvents()
                 Application.DoEvents()
                 If chkStop.Checked = True Then Exit While
-                If lblNum4.Text.Trim <> "" And chkCh4.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum4.Text, chkCh4, 1, Val(txtOCValue.Text)) : Application.DoEvents()
+                If lblNum4.Text.Trim <> "" And chkCh4.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum4.Text, chkCh4, 0, Val(txtOCValue.Text)) : Application.DoEvents()
                 If chkStop.Checked = True Then Exit While
                 Application.DoEvents()
-                If lblNum5.Text.Trim <> "" And chkCh5.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum5.Text, chkCh5, 1, Val(txtOCValue.Text)) : Application.DoEvents()
+                If lblNum5.Text.Trim <> "" And chkCh5.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum5.Text, chkCh5, 0, Val(txtOCValue.Text)) : Application.DoEvents()
                 If chkStop.Checked = True Then Exit While
                 Application.DoEvents()
-                If lblNum6.Text.Trim <> "" And chkCh6.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum6.Text, chkCh6, 1, Val(txtOCValue.Text)) : Application.DoEvents()
+                If lblNum6.Text.Trim <> "" And chkCh6.Checked = True Then ApplyUssdCodeOC_Mex(lblPort1, lblNum6.Text, chkCh6, 0, Val(txtOCValue.Text)) : Application.DoEvents()
                 If chkStop.Checked = True Then Exit While
                 ' chkCh1 is left out of this test because slot 1 is only the sender.
                 If chkCh2.Checked = False And chkCh3.Checked = False And chkCh4.Checked = False And chkCh5.Checked = False And chkCh6.Checked = False Then Exit While

@@ -722,6 +722,7 @@ l1:
 
     Private Sub btnClearOC_Click_1(sender As Object, e As EventArgs) Handles btnClearOC.Click
         lstOCNumbers.Items.Clear()
+        lblCountPre.Text = "0"
     End Sub
 
     Private Sub txtOCchargeNum1_TextChanged(sender As Object, e As EventArgs) Handles txtOCchargeNum1.TextChanged
