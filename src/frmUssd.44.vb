@@ -269,13 +269,11 @@ Partial Public Class frmUssd
                         End If
                         If Resp.Contains("رصيدك غير كاف اعمل") Then
                             DisablePort(Exxc)
-                            AddToRemoteDB_Transfer(GetNumberByPort(Exxc.Text), UssdCommand, EEEvalue)
                             Application.DoEvents()
                             Exit For
                         End If
                         ' On success, replies "9" in the same USSD session and waits a second
-                        ' before disabling the port. It records the requested amount, just as the
-                        ' insufficient-balance branch above does.
+                        ' before disabling the port. It records the requested amount.
                         If Resp.Contains("م تحويل") Then
                             Resp = "9"
                             comSerial = GetCommandCode(Resp)

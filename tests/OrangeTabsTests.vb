@@ -94,15 +94,16 @@ Public Class OrangeTabsTests
         End Using
     End Sub
 
+    'Line 2's balance is too low for the network, line 3's for the form: only line 1's is recorded.
     <Test>
     Public Sub SameAmountGoesFromEachLineWithABalance()
-        Using m = Sims(Sends(Other, 10), "")
+        Using m = Sims(Sends(Other, 10), "#7115*7*" & Other & "*10*1*" & Pin & "#|رصيدك غير كاف اعمل شحن", "")
             Dim f = Lines()
-            f.txtOCchargeNum1.Text = Other : f.txtOCchargeNum2.Text = Other : f.txtOCValueSame.Text = "10"
-            f.lblBal1.Text = "50" : f.lblBal2.Text = "3"
+            f.txtOCchargeNum1.Text = Other : f.txtOCchargeNum2.Text = Other : f.txtOCchargeNum3.Text = Other : f.txtOCValueSame.Text = "10"
+            f.lblBal1.Text = "50" : f.lblBal2.Text = "50" : f.lblBal3.Text = "3"
             Helpers.Click(f.btnOCTransferSame)
             Assert.That(Recorded("transfer", Other), Iz.EqualTo({N1 & ">" & Other & "=10"}))
-            Assert.That(m.Log(1), Does.Not.Contain("#7115*7*"))
+            Assert.That(m.Log(2), Does.Not.Contain("#7115*7*"))
             f.Hide()
         End Using
     End Sub
