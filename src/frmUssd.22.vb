@@ -25,9 +25,9 @@ Partial Public Class frmUssd
         End If
     End Sub
     Private Sub btnArrangIT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArrangIT.Click
-        ' A master number is accepted only if it is exactly 11 characters after trimming. Anything
-        ' else stops the arrangement before any slot is touched.
-        If (txtMS01.Text.Trim.Length <> 11) And (txtMS01.Text.Trim.Length <> 11) Then MsgBox("ادخل رقم خط الماستر") : Exit Sub
+        ' Either master number is accepted if it is exactly 11 characters after trimming. With
+        ' neither, the arrangement stops before any slot is touched.
+        If (txtMS01.Text.Trim.Length <> 11) And (txtMS02.Text.Trim.Length <> 11) Then MsgBox("ادخل رقم خط الماستر") : Exit Sub
         If lblNum1.Text.Trim <> "" Then
             If lblNum1.Text <> txtMS01.Text Then
                 If lblNum6.Text.Trim <> "" Then If lblNum6.Text = txtMS01.Text Then EXchanel(1, 6)
