@@ -122,7 +122,7 @@ Partial Public Class frmUssd
         On Error Resume Next
         Dim i As Integer
         i = 0
-        lstNumbers.Items.Clear()
+        lstNum.Items.Clear()
         objDataTabletemp = objData.QueryDatabase _
             ("SELECT * FROM svrnums")
         If objDataTabletemp.Rows.Count < 1 Then

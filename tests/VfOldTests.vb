@@ -39,11 +39,14 @@ Public Class VfOldTests
         f.Hide()
     End Sub
 
-    'Lines 1 and 3 have numbers: from entry 2 of three the targets wrap round to entry 0.
+    'Lines 1 and 3 have numbers: from entry 2 of three the targets wrap round to entry 0. A
+    'refresh of the Services tab's lists first leaves this list as it is.
     <Test>
     Public Sub RotateHandsOutTheNextTargets()
         Dim f = Helpers.OpenForm(3)
         f.lstNumbers.Items.AddRange({T1, T2, "01033333333"})
+        Helpers.Click(f.btnRefreshMsg)
+        Assert.That(f.lstNumbers.Items.Count, Iz.EqualTo(3))
         f.lblNum1.Text = N1 : f.lblNum2.Text = "" : f.lblNum3.Text = "01000000003" : f.txtQtyDone.Text = "2"
         Helpers.Click(f.btnExnums)
         Assert.That({f.lblCard1.Text, f.lblCard2.Text, f.lblCard3.Text, f.txtQtyDone.Text}, Iz.EqualTo({"01033333333", "", T1, "3"}))
