@@ -347,7 +347,7 @@ Partial Public Class frmUssd
             Dim ttt As Integer = MsgBox("المبلغ المطلوب تحويلة كبير هل انت متاكد من تحويل مبلغ " & vbCrLf _
                                   & txtVCForceMony365.Text & vbCrLf _
                                   & "TopUp على الخط " & vbCrLf _
-                                  & txtTransNum2365.Text.Trim & vbCrLf _
+                                  & txtTransNum2365Gft.Text.Trim & vbCrLf _
                                   & "من جميع الخطوط المحددة", MsgBoxStyle.YesNo)
             If ttt = MsgBoxResult.No Then Return
         End If
