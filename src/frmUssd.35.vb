@@ -195,8 +195,9 @@ Partial Public Class frmUssd
         If Not Exx.IsOpen Then
             Exx.Open()
         End If
+        Dim ServiceCode As String = UssdCommand
 NEXTop1:
-        ReturnedValue = UssdCommand
+        ReturnedValue = ServiceCode
         UssdCommand = GetCommandCode(ReturnedValue)
 
         ' The command ends with a CR, and WriteLine then adds its own newline.
@@ -248,8 +249,7 @@ NEXTop1:
                     GoTo L2
                 End If
 
-                ' This reply jumps back to NEXTop1. There the current UssdCommand, now the decoded
-                ' reply text, passes through GetCommandCode again and is resent, and PortTimer
+                ' This reply jumps back to NEXTop1, which sends the service code again, and PortTimer
                 ' restarts at 1.
                 If cryp.Contains("0053006500720076006900630065002000690073002000630075007200720065006E0074006C007900200075006E0061007600610069006C00610062006C0065") Then
                     Application.DoEvents()
@@ -267,8 +267,7 @@ NEXTop1:
 
             Else
 
-                ' Either marker in a non-USSD read restarts from NEXTop1 with whatever UssdCommand
-                ' holds at that moment.
+                ' Either marker in a non-USSD read restarts from NEXTop1 with the service code.
                 If cryp.Contains("retry operation") Or cryp.Contains("D3B2DC9E1E9741E939C8FDA683C2F6709A1D16B3CB2E") Then
                     Eeret.Text = "retry operation" & vbNewLine & Eeret.Text
                     Application.DoEvents()

@@ -108,6 +108,24 @@ Public Class Vf365Tests
         End Using
     End Sub
 
+    'While the network says the service is unavailable, the service code goes again (the modems
+    'are stopped after 4 s, as the stand-in answers each new session alike).
+    <Test>
+    Public Sub CancelServicesSendsTheServiceCodeAgainWhileTheServiceIsUnavailable()
+        Dim m = Sim("*010*010#|Service is currently unavailable ـ"), log = "", gone = False
+        Dim f = Lines(m, 1)
+        Dim t As New Timer With {.Interval = 4000}
+        AddHandler t.Tick, Sub()
+                               t.Stop() : log = m.Log(0) : m.Dispose() : gone = True
+                           End Sub
+        t.Start()
+        Helpers.Click(f.btnDelTarfehy)
+        t.Stop()
+        If Not gone Then log = m.Log(0) : m.Dispose()
+        Assert.That(Regex.Matches(log, "\[(.*)\]").Cast(Of Match).Select(Function(x) x.Groups(1).Value).Distinct(), Iz.EqualTo({"*010*010#"}))
+        f.Hide()
+    End Sub
+
     <Test>
     Public Sub Top365TakesTheCashGiftThenSendsFiftyToTheGiftNumber()
         Using m = Sim(Cash365)
