@@ -87,12 +87,14 @@ Public Class Vf365Tests
     End Sub
 
     <Test>
-    Public Sub NewWalletProbeShowsTheWalletBalance()
-        Using m = Sim("*9#|لديك 125.5 جنيه في رصيد حسابك")
+    Public Sub NewWalletProbeShowsTheBalanceAndKeepsTheFawryOffer()
+        Using m = Sim("*9#|لديك 125.5 جنيه في رصيد حسابك\nاشحن انهارده ب100 جنيه")
             Dim f = Lines(m, 1)
             Helpers.Click(f.btnChkNewSims)
+            Dim t = Helpers.LocalDb().QueryDatabase("select ecode from smssave01 where enum = '01000000001'")
+            Helpers.LocalDb().DatabaseCommand("delete from smssave01 where enum = '01000000001'")
             Assert.That(Sent(m), Iz.EqualTo({"*9#"}))
-            Assert.That(f.lblBal1.Text, Iz.EqualTo("125.5"))
+            Assert.That({f.lblBal1.Text, t.Rows.Count = 1 AndAlso t.Rows(0)(0) = "100"}, Iz.EqualTo({"125.5", True}))
             f.Hide()
         End Using
     End Sub
