@@ -184,6 +184,7 @@ Public Class Vf365Tests
                                End Sub
             t.Start()
             Helpers.Click(f.btnTransGiftAutoSpVal365)
+            t.Stop()
             Call New cdataMysql().DatabaseCommand("delete from drv_topup where mob_number = '01000000001'")
             Assert.That(asked, Does.Contain("01000000008").And.Not.Contain("01000000009"))
             Assert.That(Sent(m), Iz.EqualTo({"9", "*7000*3*01000000008*100#", "1", "606060", "9"}))
