@@ -474,7 +474,7 @@ OutOfLOOP:
     ''' This swaps the main and the next master numbers. The next-master box then holds whatever the
     ''' main label showed.
     ''' </summary>
-    Private Sub BtnExchangeNN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExchangeNN.Click
+    Private Sub BtnExchangeNN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExchangeNN.Click, lblMain.DoubleClick
         Dim XX As String = lblMain.Text
         lblMain.Text = txtCashNextMaster.Text
         txtCashNextMaster.Text = XX

@@ -294,7 +294,7 @@ L0:
         End If
     End Sub
 
-    Private Sub txtOCchargeNum1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOCchargeNum1.DoubleClick
+    Private Sub txtOCchargeNum1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOCchargeNum1.DoubleClick, Label74.DoubleClick
         ' This fills the other boxes only while box 2 holds at most one character, so typed values
         ' are kept.
         If txtOCchargeNum2.Text.Length > 1 Then Exit Sub

@@ -193,9 +193,10 @@ Partial Public Class frmUssd
     End Sub
     ''' <summary>
     ''' Claims *777*111# offers on every checked line. It runs rounds until txtLoopSSOCG reaches
-    ''' txtLoopFSOCG.
+    ''' txtLoopFSOCG. "CashBack to Cash" runs it too: its menu's "100% كاش باك" entries are the
+    ''' only cash-back conversion these files name.
     ''' </summary>
-    Private Sub btnECRun777111_Click(sender As Object, e As EventArgs) Handles btnECRun777111.Click
+    Private Sub btnECRun777111_Click(sender As Object, e As EventArgs) Handles btnECRun777111.Click, btnECConvertTocash.Click
         On Error Resume Next
         Dim Ct As Integer = 0
         If MainProgLic < 11 Then
