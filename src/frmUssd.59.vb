@@ -76,10 +76,12 @@ Partial Public Class frmUssd
     ''' The group run of the VfC Series on VFDec's boxes, which swap with the ones it reads for the
     ''' run. VFDec's main line (lblMainCon, which ArrangVClinesCon arranges by) is the main of the
     ''' run; the chain the lines form is shown in txtArrayOut first. After the run the next main
-    ''' is VFDec's main, as the run does with lblMain.
+    ''' is VFDec's main, as the run does with lblMain. Until a run has set it, VFDec's main is
+    ''' the VfC main (nothing else sets lblMainCon).
     ''' </summary>
     Private Sub btnAutoVCnormCon_Click(sender As Object, e As EventArgs) Handles btnAutoVCnormCon.Click
         Dim Main As String = lblMain.Text
+        If lblMainCon.Text.Trim = "" Then lblMainCon.Text = Main
         Dim Vc() As Control = {txtMonyMn, txtCashNextMaster, txtTransNum2}
         Dim Con() As Control = {txtMonyMnCon, txtCashNextMasterCon, txtTransNum2Con}
         Dim Tmp As String
