@@ -41,4 +41,16 @@ Public Module Helpers
     Public Function LocalDb() As CData
         Return New CData(Application.StartupPath & "\maindb.ngm")
     End Function
+
+    'Runs SQL on the remote database with values bound as @p0, @p1, ...; returns its rows (none for a command).
+    Public Function Remote(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Dim table As New DataTable
+        Using adapter As New MySql.Data.MySqlClient.MySqlDataAdapter(sql, DraveTo.My.MySettings.Default.RemoteDb)
+            For i = 0 To values.Length - 1
+                adapter.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            adapter.Fill(table)
+        End Using
+        Return table
+    End Function
 End Module

@@ -61,15 +61,15 @@ Public Class JoinTests
     <Test>
     Public Sub CodeLookupFindsACardAndDoubleClickGivesItTheOrder()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into cashyou (enum, ecode, f1, eproc) values ('" & Code1 & "', '01000000001', '50', '0')")
+        db.DatabaseCommand("insert into cashyou (enum, ecode, f1, eproc) values (@p0, @p1, @p2, @p3)", Code1, "01000000001", "50", "0")
         Dim f = Helpers.OpenForm(100)
         f.txtQryOrder.Text = Code1
         Helpers.KeyPress(f.txtQryOrder, Chr(13))
         Assert.That({f.lblONnumQ.Text, f.lblONvQ.Text}, Iz.EqualTo({"01000000001", "50"}))
         f.txtQryOrder.Text = "55501"
         f.txtQryOrder.GetType().GetMethod("OnMouseDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtQryOrder, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
-        Dim order = db.QueryDatabase("select eproc from cashyou where enum = '" & Code1 & "'").Rows(0)(0)
-        db.DatabaseCommand("delete from cashyou where enum = '" & Code1 & "'")
+        Dim order = db.QueryDatabase("select eproc from cashyou where enum = @p0", Code1).Rows(0)(0)
+        db.DatabaseCommand("delete from cashyou where enum = @p0", Code1)
         Assert.That(order, Iz.EqualTo("55501"))
         f.Hide()
     End Sub
@@ -77,7 +77,7 @@ Public Class JoinTests
     <Test>
     Public Sub OrderBoxesRecordTheTypedOrAnAutomaticOrderNumber()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into cashyou (enum, ecode, f1, eproc) values ('" & Code1 & "', '#1', '5', '0'), ('" & Code2 & "', '#2', '5', '0'), ('" & Code3 & "', '#3', '5', '0')")
+        db.DatabaseCommand("insert into cashyou (enum, ecode, f1, eproc) values (@p0, @p3, @p6, @p7), (@p1, @p4, @p6, @p7), (@p2, @p5, @p6, @p7)", Code1, Code2, Code3, "#1", "#2", "#3", "5", "0")
         Registry.CurrentUser.CreateSubKey("Software\DraveTo").SetValue("LastGenNumber", "41")
         Dim f = Helpers.OpenForm(100)
         For k = 1 To 6
@@ -88,8 +88,8 @@ Public Class JoinTests
         f.txtONorder1.Text = "70001"
         Helpers.KeyPress(f.txtONorder1, Chr(13))
         Helpers.Click(f.btnAutoGet)
-        Dim orders = db.QueryDatabase("select eproc from cashyou where enum in ('" & Code1 & "', '" & Code2 & "', '" & Code3 & "') order by enum").Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray()
-        db.DatabaseCommand("delete from cashyou where enum in ('" & Code1 & "', '" & Code2 & "', '" & Code3 & "')")
+        Dim orders = db.QueryDatabase("select eproc from cashyou where enum in (@p0, @p1, @p2) order by enum", Code1, Code2, Code3).Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray()
+        db.DatabaseCommand("delete from cashyou where enum in (@p0, @p1, @p2)", Code1, Code2, Code3)
         Dim reg = Registry.CurrentUser.CreateSubKey("Software\DraveTo")
         Dim last = reg.GetValue("LastGenNumber")
         reg.DeleteValue("LastGenNumber")
@@ -112,10 +112,10 @@ Public Class JoinTests
             Assert.That(Sent(m, 0), Iz.EqualTo({"*9*100*5#", "5", "1234"}))
             Assert.That(f.chkCh1.Checked, Iz.False)
             Assert.That(f.lblProgress.Text, Iz.EqualTo("OK"))
-            Dim saved = Helpers.LocalDb().QueryDatabase("SELECT ecode, f1 FROM cashyou WHERE enum = '5213001122334455'")
+            Dim saved = Helpers.LocalDb().QueryDatabase("SELECT ecode, f1 FROM cashyou WHERE enum = @p0", "5213001122334455")
             Assert.That(saved.Rows.Count, Iz.EqualTo(1))
             Assert.That({saved.Rows(0)(0), saved.Rows(0)(1)}, Iz.EqualTo({f.lblNum1.Text, "5"}))
-            Helpers.LocalDb().DatabaseCommand("DELETE FROM cashyou WHERE enum = '5213001122334455'")
+            Helpers.LocalDb().DatabaseCommand("DELETE FROM cashyou WHERE enum = @p0", "5213001122334455")
             f.Hide()
         End Using
     End Sub
@@ -197,9 +197,8 @@ Public Class JoinTests
             ' Line 1 has had two of its three self top-ups, lines 2 and 3 all three.
             f.lblChargeDone1.Text = "2" : f.lblChargeDone2.Text = "3" : f.lblChargeDone3.Text = "3"
             Helpers.Click(f.btnAutoVC_SeresWtop)
-            Dim rdb As New cdataMysql()
-            Dim hops = rdb.QueryDatabase("select mob_number, rec_number from drv_transfer where mob_number like '0100000000_' order by id").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ">" & r(1)).ToArray()
-            rdb.DatabaseCommand("delete from drv_transfer where mob_number like '0100000000_'")
+            Dim hops = Remote("select mob_number, rec_number from drv_transfer where mob_number like @p0 order by id", "0100000000_").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ">" & r(1)).ToArray()
+            Remote("delete from drv_transfer where mob_number like @p0", "0100000000_")
             Assert.That(Sent(m, 0).Where(Function(x) x <> "9").Take(3), Iz.EqualTo({"*7000*0*10#", "1234", "*9*7*01000000002*100#"}))
             Assert.That(Sent(m, 1).Concat(Sent(m, 2)).Where(Function(x) x <> "9"), Iz.EqualTo({"*9*7*01000000003*100#", "*9*7*01000000009*100#"}))
             Assert.That(hops, Iz.EqualTo({"01000000001>01000000002", "01000000002>01000000003", "01000000003>01000000009"}))

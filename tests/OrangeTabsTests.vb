@@ -51,10 +51,9 @@ Public Class OrangeTabsTests
 
     'The rows of drv_transfer or drv_topup to these receivers as "sender>receiver=value", deleted.
     Private Function Recorded(ByVal table As String, ByVal ParamArray recs() As String) As String()
-        Dim rdb As New cdataMysql()
-        Dim where = " from drv_" & table & " where rec_number in ('" & String.Join("', '", recs) & "')"
-        Dim t = rdb.QueryDatabase("select mob_number, rec_number, trans_value" & where & " order by id")
-        rdb.DatabaseCommand("delete" & where)
+        Dim where = " from drv_" & table & " where rec_number in (@p" & String.Join(", @p", Enumerable.Range(0, recs.Length)) & ")"
+        Dim t = Remote("select mob_number, rec_number, trans_value" & where & " order by id", recs)
+        Remote("delete" & where, recs)
         Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0}>{1}={2}", r(0), r(1), r(2))).ToArray
     End Function
 
@@ -176,7 +175,7 @@ Public Class OrangeTabsTests
     <Test>
     Public Sub NumberListTakesTheLinesATypedNumberAndABatchAndClears()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into vcnums (mobnum, enums) values ('01211111111', 7716)")
+        db.DatabaseCommand("insert into vcnums (mobnum, enums) values (@p0, @p1)", "01211111111", 7716)
         Dim f = Helpers.OpenForm(11)
         f.lblNum1.Text = N1 : f.lblNum2.Text = N2 : f.lblOCMMain.Text = N1
         f.lstOCNumbers.Items.Clear() : f.ckVerifyNumber.Checked = False
@@ -185,7 +184,7 @@ Public Class OrangeTabsTests
         Helpers.KeyPress(f.txtOCNumber, ChrW(13))
         f.txtOCNumber.Text = "7716"
         Helpers.KeyPress(f.txtOCNumber, ChrW(13))
-        db.DatabaseCommand("delete from vcnums where enums = 7716")
+        db.DatabaseCommand("delete from vcnums where enums = @p0", 7716)
         Assert.That(f.lstOCNumbers.Items, Iz.EqualTo({N2, Other, "01211111111"}))
         f.lstOCNumbers.SelectedIndex = 0
         Helpers.Click(f.btnDelOnePre)
@@ -339,8 +338,8 @@ Public Class OrangeTabsTests
             f.txtOtransACC.Text = "5551234" : f.txtOtransTN.Text = "7716" : f.txtOtransMP.Text = "0" : f.txtOtransRem.Text = "0"
             Helpers.Click(f.btnRefresh)
             Dim db = Helpers.LocalDb()
-            Dim t = db.QueryDatabase("select mobnum, evalue from orngtransfers where accname = '5551234' and enums = 7716")
-            db.DatabaseCommand("delete from orngtransfers where accname = '5551234'")
+            Dim t = db.QueryDatabase("select mobnum, evalue from orngtransfers where accname = @p0 and enums = @p1", "5551234", 7716)
+            db.DatabaseCommand("delete from orngtransfers where accname = @p0", "5551234")
             Assert.That(f.lblBal1.Text, Iz.EqualTo("35"))
             Assert.That(t.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & r(1)), Iz.EqualTo({N1 & "=50"}))
             f.Hide()
@@ -362,11 +361,11 @@ Public Class OrangeTabsTests
     <Test>
     Public Sub ExportWritesTheAccountsPaymentsToThePickedFile()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into orngtransfers (mobnum, xdate, evalue, accname, enums) values ('" & N1 & "', #1/5/2001#, 40, 'TESTEXP', 7716), ('" & N2 & "', #1/5/2001#, 10, 'TESTEXP', 7716)")
+        db.DatabaseCommand("insert into orngtransfers (mobnum, xdate, evalue, accname, enums) values (@p0, @p2, @p3, @p5, @p6), (@p1, @p2, @p4, @p5, @p6)", N1, N2, #1/5/2001#, 40, 10, "TESTEXP", 7716)
         Dim f = Helpers.OpenForm(11)
         f.txtOtransACC.Text = "TESTEXP" : f.txtOtransTN.Text = "7716"
         Helpers.Click(f.btnOrngAccQry)
-        db.DatabaseCommand("delete from orngtransfers where accname = 'TESTEXP'")
+        db.DatabaseCommand("delete from orngtransfers where accname = @p0", "TESTEXP")
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "orange-export-" & Guid.NewGuid.ToString("N"))
         Dim t As New Timer With {.Interval = 200, .Enabled = True}
         AddHandler t.Tick, Sub()

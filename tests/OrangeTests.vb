@@ -72,9 +72,8 @@ Public Class OrangeTests
             Dim f = Open(m, N1, N2)
             f.lblBal1.Text = "100.5" : f.lblBal2.Text = "5" : f.txtOCTransferSub.Text = "5" : f.txtOCTransferAll.Text = Other
             Helpers.Click(f.btnOCTransferAll)
-            Dim rdb As New cdataMysql()
-            Dim t = rdb.QueryDatabase("select trans_value from drv_transfer where rec_number = '" & Other & "'")
-            rdb.DatabaseCommand("delete from drv_transfer where rec_number = '" & Other & "'")
+            Dim t = Remote("select trans_value from drv_transfer where rec_number = @p0", Other)
+            Remote("delete from drv_transfer where rec_number = @p0", Other)
             Assert.That(t.Rows.Count, Iz.EqualTo(1))
             Assert.That(CDbl(t.Rows(0)(0)), Iz.EqualTo(95))
             Assert.That(m.Log(1), Does.Not.Contain("#7115*7*"))
@@ -90,7 +89,7 @@ Public Class OrangeTests
             Dim f = Open(m, N1, N2)
             f.txtOCTransferSub.Text = "0" : f.txtDoOfferWithdraw1.Text = N1 : f.txtDoOfferWithdraw2.Text = Other
             Helpers.Click(f.btnDoOfferWithdraw)
-            Call New cdataMysql().DatabaseCommand("delete from drv_transfer where rec_number in ('" & Other & "', '" & N1 & "')")
+            Remote("delete from drv_transfer where rec_number in (@p0, @p1)", Other, N1)
             Assert.That(m.Log(0), Does.Contain("[#7115*7*" & Other & "*40*1*" & Pin & "#]"))
             Assert.That(m.Log(1), Does.Contain("[#7115*7*" & N1 & "*60*1*" & Pin & "#]"))
             f.Hide()

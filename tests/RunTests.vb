@@ -22,9 +22,8 @@ Public Class RunTests
             f.txtWebSign.Text = "ADD" : f.chAutoGooo2.Checked = True
             Helpers.Click(f.btnRefresh)
             f.chAutoGooo2.Checked = False
-            Dim rdb As New cdataMysql()
-            Dim added = rdb.QueryDatabase("select mob_number from drv_nums where mob_number like '01_9900002_' order by mob_number").Rows.Cast(Of DataRow).Select(Function(r) r(0))
-            rdb.DatabaseCommand("delete from drv_nums where mob_number like '01_9900002_'")
+            Dim added = Remote("select mob_number from drv_nums where mob_number like @p0 order by mob_number", "01_9900002_").Rows.Cast(Of DataRow).Select(Function(r) r(0))
+            Remote("delete from drv_nums where mob_number like @p0", "01_9900002_")
             Assert.That({f.lblPort1.Text, f.lblPort2.Text, f.lblPort3.Text}, Iz.EqualTo({m.Port(0), m.Port(1), m.Port(2)}))
             Assert.That({f.lblPort1.ForeColor, f.lblPort2.ForeColor, f.lblPort3.ForeColor}, Iz.EqualTo({Color.Red, Color.Orange, Color.Green}))
             Assert.That({f.lblNum1.Text, f.lblNum2.Text, f.lblNum3.Text}, Iz.EqualTo({"01999000021", "01299000022", "01199000023"}))
@@ -85,14 +84,13 @@ Public Class RunTests
 
     <Test>
     Public Sub NumberBoxTakesDigitsAndEnterFindsTheNumberRemotely()
-        Dim rdb As New cdataMysql()
-        rdb.DatabaseCommand("insert into drv_nums (mob_number, Operator) values ('01999000031', '019')")
+        Remote("insert into drv_nums (mob_number, Operator) values (@p0, @p1)", "01999000031", "019")
         Dim f = Helpers.OpenForm(100)
         Dim letter As New KeyPressEventArgs("a"c)
         Raise(f.txtTransNum2, "KeyPress", letter)
         f.chkInDB.Checked = True : f.txtTransNum2.Text = "01999000031"
         Raise(f.txtTransNum2, "KeyPress", New KeyPressEventArgs(ChrW(13)))
-        rdb.DatabaseCommand("delete from drv_nums where mob_number = '01999000031'")
+        Remote("delete from drv_nums where mob_number = @p0", "01999000031")
         Assert.That({letter.KeyChar, f.txtTransNum2.BackColor}, Iz.EqualTo({ChrW(0), Color.LightGreen}))
         f.Hide()
     End Sub
@@ -124,11 +122,11 @@ Public Class RunTests
     <Test>
     Public Sub MonthsGiftsListsThisMonthsGiftsOfEachLine()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into numsgifts (mobnum, xdate, evalue, enums) values ('01999000041', #" & Today.ToString("M/d/yyyy") & "#, 35, " & Today.Month & "), ('01999000041', #1/1/2001#, 77, " & (Today.Month Mod 12 + 1) & ")")
+        db.DatabaseCommand("insert into numsgifts (mobnum, xdate, evalue, enums) values (@p0, @p1, @p2, @p3), (@p0, @p4, @p5, @p6)", "01999000041", Today, 35, Today.Month, #1/1/2001#, 77, Today.Month Mod 12 + 1)
         Dim f = Helpers.OpenForm(100)
         f.lblNum1.Text = "01999000041"
         Helpers.Click(f.btnGetInfo)
-        db.DatabaseCommand("delete from numsgifts where mobnum = '01999000041'")
+        db.DatabaseCommand("delete from numsgifts where mobnum = @p0", "01999000041")
         Assert.That(f.txtInfo.Text, Does.Contain("--------- 01999000041 ---------").And.Contain("35     -     " & Today.ToString("yyyy/MM/dd")).And.Not.Contain("77"))
         f.Hide()
     End Sub
@@ -159,13 +157,12 @@ Public Class RunTests
     'Save As asks for the file and the export ends with a message box: a timer answers both.
     <Test>
     Public Sub ServerListsTheOperatorsNumbersAndExportsThem()
-        Dim rdb As New cdataMysql()
-        rdb.DatabaseCommand("insert into drv_nums (mob_number, Operator, websign) values ('01999000051', '019', 'T13'), ('01999000052', '019', 'T13'), ('01299000053', '012', 'T13')")
+        Remote("insert into drv_nums (mob_number, Operator, websign) values (@p0, @p3, @p5), (@p1, @p3, @p5), (@p2, @p4, @p5)", "01999000051", "01999000052", "01299000053", "019", "012", "T13")
         Dim f = Helpers.OpenForm(100)
         f.lstWebQry.Items.Clear()
         f.txtWebQryOperator.Text = "019" : f.txtWebQrySign.Text = "T13" : f.txtWebQryDay.Text = "" : f.txtWebQryMonth.Text = ""
         Helpers.Click(f.btnwebQry)
-        rdb.DatabaseCommand("delete from drv_nums where websign = 'T13'")
+        Remote("delete from drv_nums where websign = @p0", "T13")
         Assert.That(f.lstWebQry.Items.Cast(Of String).OrderBy(Function(x) x), Iz.EqualTo({"01999000051", "01999000052"}))
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList.ForEach(Sub(x) x.AcceptButton.PerformClick())

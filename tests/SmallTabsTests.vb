@@ -34,14 +34,14 @@ Public Class SmallTabsTests
     <Test>
     Public Sub GroupQueryListsTheBatchAndTotalsTheirLastBalances()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into vcnums (mobnum, enums) values ('" & Num1 & "', 9920), ('" & Num2 & "', 9920)")
-        db.DatabaseCommand("insert into numsBal (mobnum, xdate, evalue) values ('" & Num1 & "', #1/5/2001#, 5), ('" & Num1 & "', #1/6/2001#, 12.5)")
+        db.DatabaseCommand("insert into vcnums (mobnum, enums) values (@p0, @p2), (@p1, @p2)", Num1, Num2, 9920)
+        db.DatabaseCommand("insert into numsBal (mobnum, xdate, evalue) values (@p0, @p1, @p2), (@p0, @p3, @p4)", Num1, #1/5/2001#, 5, #1/6/2001#, 12.5)
         Dim f = Helpers.OpenForm(3)
         f.txtEnumsVCQry.Text = "9920"
         Helpers.Click(f.btnGetQry)
         Helpers.Click(f.btnQryQry)
-        db.DatabaseCommand("delete from vcnums where enums = 9920")
-        db.DatabaseCommand("delete from numsBal where mobnum = '" & Num1 & "'")
+        db.DatabaseCommand("delete from vcnums where enums = @p0", 9920)
+        db.DatabaseCommand("delete from numsBal where mobnum = @p0", Num1)
         Assert.That(f.lstQryNumbers.Items.Cast(Of Object).Select(Function(x) CStr(x)), Iz.EqualTo({Num1, Num2}))
         Assert.That(f.lstQryBal.Items.Cast(Of Object).Select(Function(x) CStr(x)), Iz.EqualTo({"12.5", "#"}))
         Assert.That(f.lblQryTotal.Text, Iz.EqualTo("12.5"))
@@ -69,16 +69,16 @@ Public Class SmallTabsTests
     <Test>
     Public Sub ChargeNewCardsSendsTheNextCardOfTheValueAndArchivesIt()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into cardscharge (cardid, evalue, estatus, eets) values ('555000111', 9921, 0, 0), ('555000222', 9921, 0, 0)")
+        db.DatabaseCommand("insert into cardscharge (cardid, evalue, estatus, eets) values (@p0, @p2, @p3, @p3), (@p1, @p2, @p3, @p3)", "555000111", "555000222", 9921, 0)
         Using m As New Modems({"602030000000001"})
             Dim f = Line1(m, 2)
             f.cmbEvalue.SelectedIndex = f.cmbEvalue.Items.IndexOf(9921L)
             Dim qty = f.lblCardsQty.Text
             f.ckCards.Checked = True
             Helpers.Click(f.btnApplyCards)
-            Dim arch = db.QueryDatabase("select cardid, etel from cardschargearch where cardid like '555000%'")
-            db.DatabaseCommand("delete from cardscharge where evalue = 9921")
-            db.DatabaseCommand("delete from cardschargearch where cardid like '555000%'")
+            Dim arch = db.QueryDatabase("select cardid, etel from cardschargearch where cardid like @p0", "555000%")
+            db.DatabaseCommand("delete from cardscharge where evalue = @p0", 9921)
+            db.DatabaseCommand("delete from cardschargearch where cardid like @p0", "555000%")
             Assert.That(m.Log(0), Does.Contain("[*556*555000111#]").And.Contain("AT+CUSD=2").And.Not.Contain("555000222"))
             Assert.That(arch.Rows.Cast(Of DataRow).Select(Function(r) r(0) & ">" & r(1)), Iz.EqualTo({"555000111>" & Num1}))
             Assert.That({qty, f.lblCardsQty.Text}, Iz.EqualTo({"2", "1"}))
@@ -92,8 +92,8 @@ Public Class SmallTabsTests
             Dim f = Line1(m, 2)
             f.RBVoda.Checked = True : f.lblCard1.Text = "555000333" : f.ckCards.Checked = True
             Helpers.Click(f.btnApplyCards2)
-            Dim arch = Helpers.LocalDb().QueryDatabase("select etel from cardschargearch where cardid = '555000333'")
-            Helpers.LocalDb().DatabaseCommand("delete from cardschargearch where cardid = '555000333'")
+            Dim arch = Helpers.LocalDb().QueryDatabase("select etel from cardschargearch where cardid = @p0", "555000333")
+            Helpers.LocalDb().DatabaseCommand("delete from cardschargearch where cardid = @p0", "555000333")
             Assert.That(m.Log(0), Does.Contain("[*858*555000333#]"))
             Assert.That(arch.Rows(0)(0), Iz.EqualTo(Num1))
             f.Hide()
@@ -158,8 +158,7 @@ Public Class SmallTabsTests
             Helpers.Click(f.btnRefresh)
             Dim tspl = File.ReadAllText(printer)
             File.Delete(printer)
-            Dim rdb As New cdataMysql()
-            rdb.DatabaseCommand("delete from drv_nums where mob_number = '" & Num1 & "'")
+            Remote("delete from drv_nums where mob_number = @p0", Num1)
             Assert.That(tspl, Does.Contain("""" & Num1 & """").And.Contain("PRINT 1,1"))
             f.Hide()
         End Using
@@ -168,12 +167,12 @@ Public Class SmallTabsTests
     'Refreshing the service lists leaves the VFOLd tab's target list as it was.
     <Test>
     Public Sub ServiceRefreshLeavesTheTargetList()
-        Helpers.LocalDb().DatabaseCommand("insert into vcnums (mobnum, enums) values ('" & Num1 & "', 9922)")
+        Helpers.LocalDb().DatabaseCommand("insert into vcnums (mobnum, enums) values (@p0, @p1)", Num1, 9922)
         Dim f = Helpers.OpenForm(3)
         f.txtEnumsVC.Text = "9922"
         Helpers.Click(f.btnNextItems)
         Helpers.Click(f.btnRefreshMsg)
-        Helpers.LocalDb().DatabaseCommand("delete from vcnums where enums = 9922")
+        Helpers.LocalDb().DatabaseCommand("delete from vcnums where enums = @p0", 9922)
         Assert.That(f.lstNumbers.Items.Cast(Of Object).Select(Function(x) CStr(x)), Iz.EqualTo({Num1}))
         f.Hide()
     End Sub

@@ -55,9 +55,8 @@ Public Class Vf365Tests
             Dim f = Lines(m, 4)
             f.chkCh2.Checked = False : f.txtMonyMn.Text = "20"
             Helpers.Click(f.btnVCtransFrom3Up)
-            Dim rdb As New cdataMysql()
-            Dim t = rdb.QueryDatabase("select trans_value from drv_transfer where mob_number = '01000000001' and rec_number = '01000000004'")
-            rdb.DatabaseCommand("delete from drv_transfer where mob_number = '01000000001'")
+            Dim t = Remote("select trans_value from drv_transfer where mob_number = @p0 and rec_number = @p1", "01000000001", "01000000004")
+            Remote("delete from drv_transfer where mob_number = @p0", "01000000001")
             Assert.That(Sent(m), Iz.EqualTo({"*9*7*01000000004*20#", "606060", "9"}))
             Assert.That({f.chkCh1.Checked, f.chkCh4.Checked, t.Rows.Count = 1 AndAlso t.Rows(0)(0) = 20}, Iz.EqualTo({True, False, True}))
             f.Hide()
@@ -91,8 +90,8 @@ Public Class Vf365Tests
         Using m = Sim("*9#|لديك 125.5 جنيه في رصيد حسابك\nاشحن انهارده ب100 جنيه")
             Dim f = Lines(m, 1)
             Helpers.Click(f.btnChkNewSims)
-            Dim t = Helpers.LocalDb().QueryDatabase("select ecode from smssave01 where enum = '01000000001'")
-            Helpers.LocalDb().DatabaseCommand("delete from smssave01 where enum = '01000000001'")
+            Dim t = Helpers.LocalDb().QueryDatabase("select ecode from smssave01 where enum = @p0", "01000000001")
+            Helpers.LocalDb().DatabaseCommand("delete from smssave01 where enum = @p0", "01000000001")
             Assert.That(Sent(m), Iz.EqualTo({"*9#"}))
             Assert.That({f.lblBal1.Text, t.Rows.Count = 1 AndAlso t.Rows(0)(0) = "100"}, Iz.EqualTo({"125.5", True}))
             f.Hide()
@@ -134,9 +133,8 @@ Public Class Vf365Tests
             Dim f = Lines(m, 1)
             f.txtTransNum2365.Text = "01000000009" : f.txtTransNum2365Gft.Text = "01000000008" : f.txtMonyMn365.Text = "0" : f.chkNoCharge50.Checked = False
             Helpers.Click(f.btnApply365)
-            Dim rdb As New cdataMysql()
-            Dim t = rdb.QueryDatabase("select trans_value from drv_topup where mob_number = '01000000001' and rec_number = '01000000008'")
-            rdb.DatabaseCommand("delete from drv_topup where mob_number = '01000000001'")
+            Dim t = Remote("select trans_value from drv_topup where mob_number = @p0 and rec_number = @p1", "01000000001", "01000000008")
+            Remote("delete from drv_topup where mob_number = @p0", "01000000001")
             Assert.That(Sent(m), Iz.EqualTo({"*365#", "3", "1", "9", "9", "*7000*3*01000000008*50#", "9"}))
             Assert.That({f.chkCh1.Checked, t.Rows.Count = 1 AndAlso t.Rows(0)(0) = 50}, Iz.EqualTo({False, True}))
             f.Hide()
@@ -185,7 +183,7 @@ Public Class Vf365Tests
             t.Start()
             Helpers.Click(f.btnTransGiftAutoSpVal365)
             t.Stop()
-            Call New cdataMysql().DatabaseCommand("delete from drv_topup where mob_number = '01000000001'")
+            Remote("delete from drv_topup where mob_number = @p0", "01000000001")
             Assert.That(asked, Does.Contain("01000000008").And.Not.Contain("01000000009"))
             Assert.That(Sent(m), Iz.EqualTo({"9", "*7000*3*01000000008*100#", "1", "606060", "9"}))
             Assert.That(f.chkCh1.Checked, Iz.False)
@@ -200,7 +198,7 @@ Public Class Vf365Tests
             f.txtGetgft365.Text = "*365*90#" : f.txtGetgft365_2.Text = "" : f.txtLoopFSD365.Text = "1"
             f.txtTransNum2365Gft.Text = "01000000008" : f.txtVCForceMony365.Text = "15" : f.chkTransGiftAutoSpVal365.Checked = False
             Helpers.Click(f.btnAuto365)
-            Call New cdataMysql().DatabaseCommand("delete from drv_topup where mob_number = '01000000001'")
+            Remote("delete from drv_topup where mob_number = @p0", "01000000001")
             Assert.That(Sent(m), Iz.EqualTo({"*365*90#", "9", "*7000*3*01000000008*15#", "606060", "9"}))
             f.Hide()
         End Using
@@ -221,7 +219,7 @@ Public Class Vf365Tests
             f.txtTransNum2365.Text = "01000000009" : f.txtTransNum2365Gft.Text = "01000000008" : f.txtMonyMn365.Text = "0" : f.chkNoCharge50.Checked = False : f.txtVCForceMony365.Text = "15"
             f.lblMain.Text = "01000000001" : f.txtMonyMn.Text = "20" : f.txtTransNum2.Text = "01000000009" : f.ckUseNextMain.Checked = False
             Helpers.Click(f.btnRefresh)
-            Call New cdataMysql().DatabaseCommand("delete from drv_topup where mob_number = '01000000001'")
+            Remote("delete from drv_topup where mob_number = @p0", "01000000001")
             Assert.That(Sent(m).Where(Function(x) x.StartsWith("*")).Distinct(), Iz.EqualTo({"*878#", "*9*777#", "*9#", "*365*95#", "*365#", "*7000*3*01000000008*50#", "*365*90#", "*7000*3*01000000008*15#", "*9*13#"}))
             Assert.That({f.lblBal1.Text, f.lblProgress.Text}, Iz.EqualTo({"80", "DONE - Next Main 01000000001"}))
             f.Hide()

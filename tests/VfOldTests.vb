@@ -31,10 +31,10 @@ Public Class VfOldTests
     <Test>
     Public Sub WorkIdIsOneAboveTheHighestRunId()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into vcnumsrun (mobnum, enums) values ('" & T1 & "', 99990)")
+        db.DatabaseCommand("insert into vcnumsrun (mobnum, enums) values (@p0, @p1)", T1, 99990)
         Dim f = Helpers.OpenForm(3)
         Helpers.Click(f.btnWorkID)
-        db.DatabaseCommand("delete from vcnumsrun where enums = 99990")
+        db.DatabaseCommand("delete from vcnumsrun where enums = @p0", 99990)
         Assert.That(f.txtWorkID.Text, Iz.EqualTo("99991"))
         f.Hide()
     End Sub
@@ -59,8 +59,8 @@ Public Class VfOldTests
             Dim f = Open(m, 1)
             f.lblCard1.Text = T1 : f.txtWorkID.Text = "4321" : f.txtMoney.Text = "10"
             Helpers.Click(f.bt)
-            Dim runs = Helpers.LocalDb().QueryDatabase("select mobnum2 from vcnumsrun where enums = 4321")
-            Helpers.LocalDb().DatabaseCommand("delete from vcnumsrun where enums = 4321")
+            Dim runs = Helpers.LocalDb().QueryDatabase("select mobnum2 from vcnumsrun where enums = @p0", 4321)
+            Helpers.LocalDb().DatabaseCommand("delete from vcnumsrun where enums = @p0", 4321)
             Assert.That(m.Log(0), Does.Contain("[*9*7*" & T1 & "*10#]").And.Contain("[" & Pin & "]"))
             Assert.That(runs.Rows.Cast(Of DataRow).Select(Function(r) r(0)), Iz.EqualTo({N1}))
             f.Hide()
@@ -99,7 +99,7 @@ Public Class VfOldTests
             f.lstNumbers.Items.AddRange({"1", "2", "3", "4", "5", T2})
             f.lblCard1.Text = T1 : f.txtWorkID.Text = "4322" : f.txtMoney.Text = "10" : f.txtQtyDone.Text = "5"
             Helpers.Click(f.btnRunAll)
-            Helpers.LocalDb().DatabaseCommand("delete from vcnumsrun where enums = 4322")
+            Helpers.LocalDb().DatabaseCommand("delete from vcnumsrun where enums = @p0", 4322)
             Assert.That(m.Log(0), Does.Contain("[*9*7*" & T1 & "*10#]"))
             Assert.That({f.lblCard1.Text, f.txtQtyDone.Text}, Iz.EqualTo({T2, "6"}))
             f.Hide()

@@ -41,9 +41,8 @@ Public Class VfcSeriesTests
 
     'The rows the test's lines added to the table (then deleted), "from>to:value" each.
     Private Function Rows(ByVal table As String) As String()
-        Dim rdb As New cdataMysql()
-        Dim t = rdb.QueryDatabase("select mob_number, rec_number, trans_value from " & table & " where mob_number like '" & N & "_' order by id")
-        rdb.DatabaseCommand("delete from " & table & " where mob_number like '" & N & "_'")
+        Dim t = Remote("select mob_number, rec_number, trans_value from " & table & " where mob_number like @p0 order by id", N & "_")
+        Remote("delete from " & table & " where mob_number like @p0", N & "_")
         Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0}>{1}:{2}", r(0), r(1), r(2)).Replace(N, "")).ToArray()
     End Function
 
