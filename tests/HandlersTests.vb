@@ -58,15 +58,15 @@ Public Class HandlersTests
     <Test>
     Public Sub PowerListIsLoadedAndSentToAsTheAutoRunSends()
         Dim db = Helpers.LocalDb()
-        db.DatabaseCommand("insert into vcnums (mobnum, enums) values ('01011111111', 78)")
+        db.DatabaseCommand("insert into vcnums (mobnum, enums) values (@p0, @p1)", "01011111111", 78)
         Using m = Sims("*9*7*01011111111*10#|ادخل الرقم السري" & vbLf & "*9*7*01011111111*10#>606060|تم تحويل 10")
             Dim f = Lines(m, 1, 7)
             f.txtEnumsVCP.Text = "78"
             Helpers.Click(f.btnNextItemsP)
             f.txtWorkID.Text = "78" : f.txtMoney.Text = "10" : f.chkGetgift.Checked = False : f.txtTransNumP.Text = "01000000009" : f.txtTransMoneyP.Text = "5"
             Helpers.Click(f.btnAutoSendPower)
-            db.DatabaseCommand("delete from vcnums where enums = 78")
-            db.DatabaseCommand("delete from vcnumsrun where mobnum2 = '01000000001'")
+            db.DatabaseCommand("delete from vcnums where enums = @p0", 78)
+            db.DatabaseCommand("delete from vcnumsrun where mobnum2 = @p0", "01000000001")
             Assert.That(m.Log(0), Does.Contain("[*9*7*01011111111*10#]").And.Contain("[606060]"))
             Assert.That({f.lstNumbersP.Items.Count, f.lstNumbers.Items.Count, Val(f.txtQtyDoneP.Text)}, Iz.EqualTo({1, 0, 1}))
             f.Hide()
@@ -79,7 +79,7 @@ Public Class HandlersTests
             Dim f = Lines(m, 2, 100)
             f.chkCh2.Checked = False : f.lblBal2.Text = "5"
             Helpers.Click(f.btnGetVodaBal)
-            Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum in ('01000000001', '01000000002')")
+            Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum in (@p0, @p1)", "01000000001", "01000000002")
             Assert.That(m.Log(0), Does.Contain("[*60#]"))
             Assert.That({f.lblBal1.Text, f.lblBal2.Text}, Iz.EqualTo({"27.5", "5"}))
             f.Hide()
@@ -103,7 +103,7 @@ Public Class HandlersTests
             Dim f = Lines(m, 1, 100)
             f.lblBal1.Text = "52.5" : f.lblCard1.Text = "01000000009"
             Helpers.Click(f.btnTransAllMony)
-            Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum = '01000000001'")
+            Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum = @p0", "01000000001")
             Assert.That(m.Log(0), Does.Match("\[\*9\*7\*01000000009\*50#][\s\S]*\[606060]"))
             f.Hide()
         End Using
@@ -172,9 +172,8 @@ Public Class HandlersTests
         Raise(f.txtNumberToAddinRobot, "OnKeyPress", letter)
         f.txtWebSign.Text = "ADD" : f.txtNumberToAddinRobot.Text = "01099999999"
         Helpers.KeyPress(f.txtNumberToAddinRobot, Chr(13))
-        Dim rdb As New cdataMysql()
-        Dim rows = rdb.QueryDatabase("select websign from drv_nums where mob_number = '01099999999'")
-        rdb.DatabaseCommand("delete from drv_nums where mob_number = '01099999999'")
+        Dim rows = Helpers.Remote("select websign from drv_nums where mob_number = @p0", "01099999999")
+        Helpers.Remote("delete from drv_nums where mob_number = @p0", "01099999999")
         Assert.That({AscW(letter.KeyChar) & "", rows.Rows.Count & "", rows.Rows(0)(0), f.txtNumberToAddinRobot.Text}, Iz.EqualTo({"0", "1", "ADD", ""}))
         f.Hide()
     End Sub
@@ -187,8 +186,7 @@ Public Class HandlersTests
             f.lblMain.Text = "01000000002" : f.txtMonyMn.Text = "7" : f.chkGetgift.Checked = False : f.chkChargeOnSame.Checked = False
             f.lblMainCon.Text = "01000000001" : f.txtMonyMnCon.Text = "100" : f.txtCashNextMasterCon.Text = "01000000009" : f.txtTransNum2Con.Text = "01000000008"
             Helpers.Click(f.btnAutoVCnormCon)
-            Dim rdb As New cdataMysql()
-            rdb.DatabaseCommand("delete from drv_transfer where mob_number like '0100000000_'")
+            Helpers.Remote("delete from drv_transfer where mob_number like @p0", "0100000000_")
             Assert.That(m.Log(0), Does.Contain("[*9*7*01000000002*100#]"))
             Assert.That(m.Log(1), Does.Contain("[*9*7*01000000009*100#]"))
             Assert.That(f.txtArrayOut.Text, Does.Contain(">> 01000000002").And.Contain(">> 01000000009"))
