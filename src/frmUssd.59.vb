@@ -74,8 +74,7 @@ Partial Public Class frmUssd
 
     ''' <summary>
     ''' The group run of the VfC Series on VFDec's boxes, which swap with the ones it reads for the
-    ''' run. VFDec's main line (lblMainCon, which ArrangVClinesCon arranges by) is the main of the
-    ''' run; the chain the lines form is shown in txtArrayOut first. After the run the next main
+    ''' run. VFDec's main line (lblMainCon) is the run's main (lblMain) while it runs; the chain the lines form is shown in txtArrayOut first. After the run the next main
     ''' is VFDec's main, as the run does with lblMain. Until a run has set it, VFDec's main is
     ''' the VfC main (nothing else sets lblMainCon).
     ''' </summary>
@@ -85,12 +84,12 @@ Partial Public Class frmUssd
         Dim Vc() As Control = {txtMonyMn, txtCashNextMaster, txtTransNum2}
         Dim Con() As Control = {txtMonyMnCon, txtCashNextMasterCon, txtTransNum2Con}
         Dim Tmp As String
+        lblMain.Text = lblMainCon.Text
         ArrangVClinesCon()
         SetTransChart()
         For n = 0 To 2
             Tmp = Vc(n).Text : Vc(n).Text = Con(n).Text : Con(n).Text = Tmp
         Next
-        lblMain.Text = lblMainCon.Text
         BtnAutoVCnorm_Click(sender, e)
         lblMainCon.Text = lblMain.Text : lblMain.Text = Main
         For n = 0 To 2

@@ -19,6 +19,11 @@ Public Class OrangeTabsTests
         box.Close()
     End Sub
 
+    <OneTimeTearDown>
+    Public Sub StopClosingBoxes()
+        Boxes.Stop()
+    End Sub
+
     <TearDown>
     Public Sub NoMessageBox()
         Dim text = shown
