@@ -344,29 +344,29 @@ STOKimg0:
         End If
 
         If lblNum1.Text.Trim <> "" And chkCh1.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort1, txtOCchargeNum1.Text, Val(lblGiftV1.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal1.Text)) - Val(txtOCTransferSub.Text))), 0))
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort1, txtOCchargeNum1.Text, OCChargeAmount(lblGiftV1, lblBal1))
             ' Whenever the call leaves a channel unchecked, the pass count restarts from zero, so
             ' the pass limit is counted from the last channel that finished.
             If chkCh1.Checked = False Then CMDcount = 0
         End If
         If lblNum2.Text.Trim <> "" And chkCh2.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort2, txtOCchargeNum2.Text, Val(lblGiftV2.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal2.Text)) - Val(txtOCTransferSub.Text))), 0))
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort2, txtOCchargeNum2.Text, OCChargeAmount(lblGiftV2, lblBal2))
             If chkCh2.Checked = False Then CMDcount = 0
         End If
         If lblNum3.Text.Trim <> "" And chkCh3.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort3, txtOCchargeNum3.Text, Val(lblGiftV3.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal3.Text)) - Val(txtOCTransferSub.Text))), 0))
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort3, txtOCchargeNum3.Text, OCChargeAmount(lblGiftV3, lblBal3))
             If chkCh3.Checked = False Then CMDcount = 0
         End If
         If lblNum4.Text.Trim <> "" And chkCh4.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort4, txtOCchargeNum4.Text, Val(lblGiftV4.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal4.Text)) - Val(txtOCTransferSub.Text))), 0))
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort4, txtOCchargeNum4.Text, OCChargeAmount(lblGiftV4, lblBal4))
             If chkCh4.Checked = False Then CMDcount = 0
         End If
         If lblNum5.Text.Trim <> "" And chkCh5.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort5, txtOCchargeNum5.Text, Val(lblGiftV5.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal5.Text)) - Val(txtOCTransferSub.Text))), 0))
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort5, txtOCchargeNum5.Text, OCChargeAmount(lblGiftV5, lblBal5))
             If chkCh5.Checked = False Then CMDcount = 0
         End If
         If lblNum6.Text.Trim <> "" And chkCh6.Checked = True Then
-            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort6, txtOCchargeNum6.Text, Val(lblGiftV6.Text) + If(ckOCBalWithBack.Checked, Math.Max(0, CInt(Fix(Val(lblBal6.Text)) - Val(txtOCTransferSub.Text))), 0))
+            SetUssdOrderVcashTraVXPVaryGiftOrangeCash(lblPort6, txtOCchargeNum6.Text, OCChargeAmount(lblGiftV6, lblBal6))
             If chkCh6.Checked = False Then CMDcount = 0
         End If
         If chkStop.Checked = True Then
@@ -384,6 +384,15 @@ DoSubOC:
         lblProgress.Text = "OK"
 
     End Sub
+
+    ''' <summary>
+    ''' A line's amount as btnOCTopup's send phase works it out: its gift, plus with
+    ''' ckOCBalWithBack the whole part of its balance above the reserve in txtOCTransferSub.
+    ''' </summary>
+    Private Function OCChargeAmount(ByVal gift As Label, ByVal bal As Label) As Integer
+        If ckOCBalWithBack.Checked = False Then Return Val(gift.Text)
+        Return Val(gift.Text) + Math.Max(0, Fix(Val(bal.Text)) - Val(txtOCTransferSub.Text))
+    End Function
 
     Private Sub txtQryOrder_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtQryOrder.KeyPress
         If Asc(e.KeyChar) = 13 Then

@@ -61,40 +61,39 @@ Partial Public Class frmUssd
     End Sub
 
     Private Sub SwapPowerBoxes()
-        Dim Old() As TextBox = {txtTransNum, txtTransMoney, txtTotalTransVal, txtLoopSVC, txtLoopFVC, txtQtyDone}
-        Dim Power() As TextBox = {txtTransNumP, txtTransMoneyP, txtTotalTransValP, txtLoopSVCP, txtLoopFVCP, txtQtyDoneP}
-        Dim Tmp As String
-        For n = 0 To 5
-            Tmp = Old(n).Text : Old(n).Text = Power(n).Text : Power(n).Text = Tmp
-        Next
+        SwapTexts({txtTransNum, txtTransMoney, txtTotalTransVal, txtLoopSVC, txtLoopFVC, txtQtyDone}, {txtTransNumP, txtTransMoneyP, txtTotalTransValP, txtLoopSVCP, txtLoopFVCP, txtQtyDoneP})
         Dim Items() As Object = lstNumbers.Items.Cast(Of Object).ToArray()
         lstNumbers.Items.Clear() : lstNumbers.Items.AddRange(lstNumbersP.Items.Cast(Of Object).ToArray())
         lstNumbersP.Items.Clear() : lstNumbersP.Items.AddRange(Items)
     End Sub
 
+    'Swaps the texts of the boxes in a with those of the boxes at the same places in b.
+    Private Sub SwapTexts(ByVal a() As Control, ByVal b() As Control)
+        Dim Tmp As String
+        For n = 0 To a.Length - 1
+            Tmp = a(n).Text : a(n).Text = b(n).Text : b(n).Text = Tmp
+        Next
+    End Sub
+
     ''' <summary>
     ''' The group run of the VfC Series on VFDec's boxes, which swap with the ones it reads for the
-    ''' run. VFDec's main line (lblMainCon) is the run's main (lblMain) while it runs; the chain the lines form is shown in txtArrayOut first. After the run the next main
-    ''' is VFDec's main, as the run does with lblMain. Until a run has set it, VFDec's main is
-    ''' the VfC main (nothing else sets lblMainCon).
+    ''' run. VFDec's main line (lblMainCon) is the run's main (lblMain) while it runs; the chain
+    ''' the lines form is shown in txtArrayOut first. After the run the next main is VFDec's main,
+    ''' as the run does with lblMain. Until a run has set it, VFDec's main is the VfC main
+    ''' (nothing else sets lblMainCon).
     ''' </summary>
     Private Sub btnAutoVCnormCon_Click(sender As Object, e As EventArgs) Handles btnAutoVCnormCon.Click
         Dim Main As String = lblMain.Text
-        If lblMainCon.Text.Trim = "" Then lblMainCon.Text = Main
         Dim Vc() As Control = {txtMonyMn, txtCashNextMaster, txtTransNum2}
         Dim Con() As Control = {txtMonyMnCon, txtCashNextMasterCon, txtTransNum2Con}
-        Dim Tmp As String
+        If lblMainCon.Text.Trim = "" Then lblMainCon.Text = Main
         lblMain.Text = lblMainCon.Text
         ArrangVClinesCon()
         SetTransChart()
-        For n = 0 To 2
-            Tmp = Vc(n).Text : Vc(n).Text = Con(n).Text : Con(n).Text = Tmp
-        Next
+        SwapTexts(Vc, Con)
         BtnAutoVCnorm_Click(sender, e)
         lblMainCon.Text = lblMain.Text : lblMain.Text = Main
-        For n = 0 To 2
-            Tmp = Vc(n).Text : Vc(n).Text = Con(n).Text : Con(n).Text = Tmp
-        Next
+        SwapTexts(Vc, Con)
     End Sub
 
     ''' <summary>
