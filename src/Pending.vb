@@ -1,8 +1,9 @@
-'Placeholders for members that an open issue writes; each throws naming that issue.
-'The issue that writes a member removes its placeholder here.
+'The Run loop's Cash Kings call (btnCashKing_Click, when its Auto box is ticked). The sources
+'name nothing for it to send (no code, prompt or reply), so it only throws; it is joined to no
+'button.
 
 Partial Public Class frmUssd
     Private Sub btnCashKing_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Throw New NotImplementedException("Issue 8: Vodafone 365 offers, the full 365 run, Cash Kings and the USSD macro")
+        Throw New NotImplementedException("Cash Kings: the sources name nothing for it to send")
     End Sub
 End Class

@@ -73,30 +73,30 @@ Partial Public Class frmUssd
         End If
         Application.DoEvents()
 
-        If lblNum2.Text.Trim <> "" And lblCard2.Text.Trim <> "" And chkCh2.Checked = True Then
+        If lblNum2.Text.Trim <> "" And lblCard2.Text.Trim <> "" And chkCh2.Checked = True AndAlso Val(lblBal2.Text) >= 10 Then
             ApplyUssdCodeVCP_EXAll(lblPort2, lblCard2.Text.Trim, lblBal2.Text)
             txtInfo.Text = "تم طلب تحويل" & vbCrLf & lblCard2.Text & vbCrLf & lblNum2.Text & vbCrLf & txtInfo.Text
         End If
         Application.DoEvents()
 
-        If lblNum3.Text.Trim <> "" And lblCard3.Text.Trim <> "" And chkCh3.Checked = True Then
+        If lblNum3.Text.Trim <> "" And lblCard3.Text.Trim <> "" And chkCh3.Checked = True AndAlso Val(lblBal3.Text) >= 10 Then
             ApplyUssdCodeVCP_EXAll(lblPort3, lblCard3.Text.Trim, lblBal3.Text)
             txtInfo.Text = "تم طلب تحويل" & vbCrLf & lblCard3.Text & vbCrLf & lblNum3.Text & vbCrLf & txtInfo.Text
         End If
         Application.DoEvents()
 
-        If lblNum4.Text.Trim <> "" And lblCard4.Text.Trim <> "" And chkCh4.Checked = True Then
+        If lblNum4.Text.Trim <> "" And lblCard4.Text.Trim <> "" And chkCh4.Checked = True AndAlso Val(lblBal4.Text) >= 10 Then
             ApplyUssdCodeVCP_EXAll(lblPort4, lblCard4.Text.Trim, lblBal4.Text)
             txtInfo.Text = "تم طلب تحويل" & vbCrLf & lblCard4.Text & vbCrLf & lblNum4.Text & vbCrLf & txtInfo.Text
         End If
         Application.DoEvents()
-        If lblNum5.Text.Trim <> "" And lblCard5.Text.Trim <> "" And chkCh5.Checked = True Then
+        If lblNum5.Text.Trim <> "" And lblCard5.Text.Trim <> "" And chkCh5.Checked = True AndAlso Val(lblBal5.Text) >= 10 Then
 
             ApplyUssdCodeVCP_EXAll(lblPort5, lblCard5.Text.Trim, lblBal5.Text)
             txtInfo.Text = "تم طلب تحويل" & vbCrLf & lblCard5.Text & vbCrLf & lblNum5.Text & vbCrLf & txtInfo.Text
         End If
         Application.DoEvents()
-        If lblNum6.Text.Trim <> "" And lblCard6.Text.Trim <> "" And chkCh6.Checked = True Then
+        If lblNum6.Text.Trim <> "" And lblCard6.Text.Trim <> "" And chkCh6.Checked = True AndAlso Val(lblBal6.Text) >= 10 Then
             ApplyUssdCodeVCP_EXAll(lblPort6, lblCard6.Text.Trim, lblBal6.Text)
             txtInfo.Text = "تم طلب تحويل" & vbCrLf & lblCard6.Text & vbCrLf & lblNum6.Text & vbCrLf & txtInfo.Text
         End If

@@ -8,7 +8,7 @@ Partial Public Class frmUssd
 
     Friend WithEvents txtTayerValue As System.Windows.Forms.TextBox
 
-    Private Sub btnTayerPullAllBals_Click(sender As Object, e As System.EventArgs) Handles btnTayerPullAllBals.Click
+    Private Sub btnTayerPullAllBals_Click(sender As Object, e As System.EventArgs) Handles btnTayerPullAllBals.Click, btnTayerPullAllBalsMony.Click
         Dim yy As Integer
         yy = 0
         If MainProgLic < 11 Then

@@ -234,27 +234,27 @@ NextMain:
                 If Not txtRet01.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum1.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum1.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet02.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum2.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum2.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet03.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum3.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum3.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet04.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum4.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum4.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet05.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum5.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum5.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 Else
                     GoTo MainDone
@@ -268,22 +268,22 @@ NextMain:
                 If Not txtRet01.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum1.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum1.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet02.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum2.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum2.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet03.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum3.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum3.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet04.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum4.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum4.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 Else
                     GoTo MainDone
@@ -297,17 +297,17 @@ NextMain:
                 If Not txtRet01.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum1.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum1.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet02.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum2.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum2.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet03.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum3.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum3.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 Else
                     GoTo MainDone
@@ -321,12 +321,12 @@ NextMain:
                 If Not txtRet01.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum1.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum1.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 ElseIf Not txtRet02.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum2.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum2.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 Else
                     GoTo MainDone
@@ -340,7 +340,7 @@ NextMain:
                 If Not txtRet01.Text.Contains("تم شحن رصيد") Then
                     txtCashNextMaster.Text = lblNum1.Text
                     BtnTransToNextMain_Click(sender, e)
-                    lblMain.Text = lblNum1.Text
+                    lblMain.Text = txtCashNextMaster.Text
                     txtCashNextMaster.Text = ""
                 Else
                     GoTo MainDone

@@ -210,4 +210,11 @@ Partial Public Class frmUssd
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' The Points tab's main line is the VfC main, as double-clicking a number sets it.
+    ''' </summary>
+    Private Sub lblMain_TextChanged(sender As Object, e As EventArgs) Handles lblMain.TextChanged
+        lblMainPoints.Text = lblMain.Text
+    End Sub
 End Class

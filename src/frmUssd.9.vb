@@ -323,9 +323,7 @@ Partial Public Class frmUssd
         Else
             If Exxc.ForeColor = Color.Orange Then
                 If Exxc.Text.Trim <> "" Then
-                    ' Unlike the other codes, this literal carries a quote and ",15" after the
-                    ' code. GetCommandCode receives it as is.
-                    MInNumberforPortWithEqvOp = "#100*6*1*2#"",15"
+                    MInNumberforPortWithEqvOp = "#100*6*1*2#"
                 End If
 
             Else

@@ -99,12 +99,15 @@ Public Class HandlersTests
 
     <Test>
     Public Sub WholeCashSendsTheBalanceLessTwoToTheTarget()
-        Using m = Sims("*9*7*01000000009*50#|ادخل الرقم السري" & vbLf & "*9*7*01000000009*50#>606060|تم تحويل 50")
-            Dim f = Lines(m, 1, 100)
+        Using m = Sims("*9*7*01000000009*50#|ادخل الرقم السري" & vbLf & "*9*7*01000000009*50#>606060|تم تحويل 50", "")
+            Dim f = Lines(m, 2, 100)
             f.lblBal1.Text = "52.5" : f.lblCard1.Text = "01000000009"
+            ' Line 2 is under 10: nothing is sent on it, and the click returns.
+            f.lblBal2.Text = "8" : f.lblCard2.Text = "01000000009"
             Helpers.Click(f.btnTransAllMony)
-            Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum = @p0", "01000000001")
+            Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum like @p0", "0100000000_")
             Assert.That(m.Log(0), Does.Match("\[\*9\*7\*01000000009\*50#][\s\S]*\[606060]"))
+            Assert.That({m.Log(1), f.lblProgress.Text}, Iz.EqualTo({"", "OK"}))
             f.Hide()
         End Using
     End Sub

@@ -139,7 +139,10 @@ Public Class JoinTests
             Dim f = Lines(m, 1)
             f.txtTayerPass.Text = "1234" : f.txtTayerNextMain.Text = "01000000009" : f.chbeep.Checked = False
             Helpers.Click(f.btnTayerPullAllBals)
-            Assert.That(Sent(m, 0), Iz.EqualTo({"*666*6*1234#", "*666*2*01000000009*150.5*1234#", "01000000009"}))
+            f.chkCh1.Checked = True
+            Helpers.Click(f.btnTayerPullAllBalsMony)
+            Assert.That(Sent(m, 0), Iz.EqualTo({"*666*6*1234#", "*666*2*01000000009*150.5*1234#", "01000000009",
+                                                "*666*6*1234#", "*666*2*01000000009*150.5*1234#", "01000000009"}))
             Assert.That(f.chkCh1.Checked, Iz.False)
             f.Hide()
         End Using
@@ -170,14 +173,14 @@ Public Class JoinTests
         End Using
     End Sub
 
-    'Nothing in the program writes lblMainPoints, the line the points come from: the test sets it.
     <Test>
     Public Sub ChargePointsTopsUpTheOtherLinesFromLineOnesCash()
         Using m As New Modems({"602020000000001"}, {"*7000*3*01000000002*10#" & vbTab & "ادخل الرقم السري باللغة الانجليزية" & vbLf &
                                                    "*7000*3*01000000002*10#>1234" & vbTab & "تم شحن 10 جنيه"})
             Dim f = Lines(m, 1)
             f.lblNum2.Text = "01000000002" : f.chkCh2.Checked = True
-            f.lblMainPoints.Text = "01000000001" : f.lblMain.Text = "01000000001"
+            f.lblMain.Text = ""
+            f.lblNum1.GetType().GetMethod("OnMouseDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.lblNum1, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
             f.txtPointsValue.Text = "10" : f.txtPointsF.Text = "1" : f.txtPass.Text = "1234"
             Helpers.Click(f.btnAutoVC_ChargePoints)
             Assert.That(Sent(m, 0), Iz.EqualTo({"9", "*7000*3*01000000002*10#", "1234"}))

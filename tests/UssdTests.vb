@@ -64,10 +64,12 @@ Public Class UssdTests
 
     <Test>
     Public Sub MissedNumbersFillANumberLeftEmpty()
-        Using m As New Modems({"602020000000001"}, {"*878#" & vbTab & "Your number is 01000000001"})
-            Dim f = Grid(m, {True})
+        Using m As New Modems({"602020000000001", "602010000000002"}, {"*878#" & vbTab & "Your number is 01000000001", "#100*6*1*2#" & vbTab & "رقمك 01200000002"})
+            Dim f = Grid(m, {True, True})
+            ' Line 2 is an Orange line whose number is missing.
+            f.lblPort2.ForeColor = Color.Orange : f.lblNum2.Text = ""
             Helpers.Click(f.btnNumbers)
-            Assert.That(f.lblNum1.Text, Iz.EqualTo("01000000001"))
+            Assert.That({f.lblNum1.Text, f.lblNum2.Text}, Iz.EqualTo({"01000000001", "01200000002"}))
             f.lblNum1.Text = ""
             Helpers.Click(f.btnRefreshMissed)
             Assert.That(f.lblNum1.Text, Iz.EqualTo("01000000001"))

@@ -35,15 +35,19 @@ Public Class Vf365Tests
     End Function
 
     <Test>
-    Public Sub Full365RunChainsChargesTheGiftAndReadsTheBalance()
+    Public Sub Full365RunChainsChargesTheGiftHandsOffAndReadsTheBalance()
         Dim script = Bal.Concat({"*9*7*01000000002*20#|أدخل الرقم السري", "*9*7*01000000002*20#>606060|تم تحويل 20 جنيه", "*9*300#|1-10 جنيه فلوس على محفظتك", "*7000*3*01000000009*10#|تم شحن رصيد 10"})
-        Using m As New Modems({"602020000000001", "602020000000002"}, {String.Join(vbLf, script).Replace("|", vbTab), String.Join(vbLf, Bal).Replace("|", vbTab)})
+        Dim back = Bal.Concat({"*9*7*01000000001*20#|أدخل الرقم السري", "*9*7*01000000001*20#>606060|تم تحويل 20 جنيه"})
+        Using m As New Modems({"602020000000001", "602020000000002"}, {String.Join(vbLf, script).Replace("|", vbTab), String.Join(vbLf, back).Replace("|", vbTab)})
             Dim f = Lines(m, 2, 11)
             f.lblMain.Text = "01000000001" : f.txtMonyMn.Text = "20" : f.txtTransNum2.Text = "01000000009"
             f.ckUseNextMain.Checked = False : f.chkGetgift.Checked = True : f.chkTransGift.Checked = True : f.chkUse365inprcss.Checked = False : f.chkTransferAllNormalVoda.Checked = False
+            ' Two rounds (1 > 2, 2 > 1): the main, line 1, was charged in round 1 and line 2 was not,
+            ' so the main is handed to line 2.
+            f.txtLoopF.Text = "2"
             Helpers.Click(f.btnVodaAuto365)
             Assert.That(Sent(m).Where(Function(x) x.StartsWith("*")).Distinct(), Iz.EqualTo({"*9*7*01000000002*20#", "*9*300#", "*7000*3*01000000009*10#", "*9*13#"}))
-            Assert.That({f.lblBal1.Text, f.lblBal2.Text, f.lblProgress.Text}, Iz.EqualTo({"80", "80", "DONE - Next Main 01000000002"}))
+            Assert.That({f.lblBal1.Text, f.lblBal2.Text, f.lblMain.Text, f.lblProgress.Text}, Iz.EqualTo({"80", "80", "01000000002", "DONE - Next Main 01000000002"}))
             f.Hide()
         End Using
     End Sub
