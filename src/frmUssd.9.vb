@@ -474,6 +474,14 @@ L0:
         Application.DoEvents()
     End Sub
 
+    Private Function UssdReplyCut(ByVal s As String) As Boolean
+        Dim t As String = s.TrimEnd().TrimEnd(","c)
+        Dim ix As Integer = t.IndexOf("+CUSD: ")
+        If ix < 0 Then Return False
+        Dim q As Integer = t.IndexOf("""", ix)
+        Return q >= 0 AndAlso t.IndexOf(",", q) < 0
+    End Function
+
     ''' <summary>
     ''' Sends one code and waits for the first +CUSD reply, which is prepended to Eeret. The reply
     ''' text can recolour Eeret, disable the line, or record a balance or amount.
@@ -510,10 +518,11 @@ L0:
         Application.DoEvents()
 
         Dim codeConn As Integer
+        Dim cutReply As String = ""
 
         ' Waits at most 21 rounds of 9 reads. A round is 250 ms plus 8 pauses of 500 ms, so giving
-        ' up takes about 21 × 4.25 s ≈ 89 s. Any +CUSD reply ends the wait after one pass through
-        ' the checks below.
+        ' up takes about 21 × 4.25 s ≈ 89 s. Any complete +CUSD reply ends the wait after one pass
+        ' through the checks below.
         For codeConn = 0 To 20
             Thread.Sleep(250)
             Dim i As Integer = 1
@@ -524,7 +533,11 @@ L0:
                     txtInfo.Text = ss2 & vbNewLine & txtInfo.Text
                 End If
 
-                If ss2.Contains("+CUSD: ") Then
+                ss2 = cutReply & ss2
+                cutReply = ""
+                If UssdReplyCut(ss2) Then
+                    cutReply = ss2
+                ElseIf ss2.Contains("+CUSD: ") Then
                     ixi = ss2.IndexOf("+CUSD: ")
                     ' Skips the 7 characters of "+CUSD: " plus 3 more for the status digit, comma
                     ' and opening quote, so in +CUSD: 1,"0031...",72 the text starts at the
@@ -875,11 +888,13 @@ L0:
                 If ss3.Contains("+CUSD:") Then
                     If ss3.Contains("+CUSD: 0") Then
                         ixi = ss3.IndexOf("+CUSD: 0")
-                    Else
+                    ElseIf ss3.Contains("+CUSD: 1") Then
                         ixi = ss3.IndexOf("+CUSD: 1")
+                    Else
+                        ixi = ss3.IndexOf("+CUSD:")
                     End If
 
-                    ' Skips the 8 characters of "+CUSD: 0" or "+CUSD: 1" and the comma. The
+                    ' Skips the 8 characters of "+CUSD: " and the status digit, and the comma. The
                     ' opening quote that remains is trimmed below.
                     ss4 = ss3.Substring(ixi + 9, ss3.Length - ixi - 9).Trim.Trim("o").Trim("" & vbCr & "").Trim("" & vbCr & "").Trim
                     ixi = ss4.IndexOf(",")
