@@ -55,6 +55,7 @@ Partial Public Class frmUssd
         ' An RD_name of "NO" means no remote database. The check returns False without querying.
         If RD_name = "NO" Then Return False
         objDataTabletemp = objDataRemote.QueryDatabase("SELECT mob_number FROM " & RD_name & "_nums  where  mob_number = '" & EscapeSqlValue(EEtel) & "'")
+        If Err.Number <> 0 Then Return False
         ' Keeps the form responsive while the remote query result is used.
         Application.DoEvents()
         If objDataTabletemp.Rows.Count > 0 Then
@@ -68,6 +69,7 @@ Partial Public Class frmUssd
         If RD_name = "NO" Then Return False
         ' True only when this exact sender and receiver pair already has a transfer row.
         objDataTabletemp = objDataRemote.QueryDatabase("SELECT mob_number FROM " & RD_name & "_transfer  where  mob_number = '" & EscapeSqlValue(EEtel1) & "' and rec_number = '" & EscapeSqlValue(EEtel2) & "'")
+        If Err.Number <> 0 Then Return False
         Application.DoEvents()
         If objDataTabletemp.Rows.Count > 0 Then
             Return True
@@ -137,6 +139,7 @@ L0:
         ' An aggregate with no GROUP BY returns one row even when nothing matches. The "0-0"
         ' branch is reached only when that row is missing.
         objDataTabletemp = objDataRemote.QueryDatabase("SELECT sum(trans_value) , count(trans_value)  FROM " & RD_name & "_topup  where  mob_number = '" & EscapeSqlValue(eeTel) & "'")
+        If Err.Number <> 0 Then Return "0"
         Application.DoEvents()
         Dim OutTxt As String
         If objDataTabletemp.Rows.Count > 0 Then
@@ -144,7 +147,9 @@ L0:
         Else
             OutTxt = "0-0"
         End If
+        Err.Clear()
         objDataTabletemp = objDataRemote.QueryDatabase("SELECT  count(mob_number)  FROM " & RD_name & "_transfer  where  mob_number = '" & EscapeSqlValue(eeTel) & "'")
+        If Err.Number <> 0 Then Return "0"
         Application.DoEvents()
         If objDataTabletemp.Rows.Count > 0 Then
             OutTxt = OutTxt & "-" & objDataTabletemp.Rows(0).Item(0)
