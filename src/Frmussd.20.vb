@@ -317,9 +317,9 @@ WtagainSS:
                         STKComand = "9"
                         BuilUSSDCommand = GetCommandCode(STKComand)
                         serport.WriteLine(BuilUSSDCommand & Chr(13))
-                        ' Arguments here are passed as UssdCommand first and the modem number
+                        ' Arguments here are passed as the modem number first and UssdCommand
                         ' second.
-                        AddToRemoteDB_Transfer(UssdCommand, GetNumberByPort(Exxc.Text), Val(txtMonyMn.Text))
+                        AddToRemoteDB_Transfer(GetNumberByPort(Exxc.Text), UssdCommand, Val(txtMonyMn.Text))
                         Thread.Sleep(1000)
                         If EEFlage = 0 Then
                             ExxcArd.Checked = False
@@ -508,12 +508,12 @@ Eror:
         Thread.Sleep(1000)
         Application.DoEvents()
 WtagainSS:
-        If chkStop.Checked Then Exit Sub
+        If chkStop.Checked Then GoTo Eror
         lblProgress.Text = "ONPss " & Exxc.Text
         Application.DoEvents()
         ' 31 reads 800 ms apart, about 25 seconds per window.
         For kk = 0 To 30
-            If chkStop.Checked Then Exit Sub
+            If chkStop.Checked Then GoTo Eror
 
             Thread.Sleep(800)
             Info = serport.ReadExisting
