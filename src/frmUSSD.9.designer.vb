@@ -116,7 +116,7 @@ Partial Class frmUssd
         '
         'SFD
         '
-        Me.SFD.DefaultExt = "*.jpg"
+        Me.SFD.DefaultExt = "jpg"
         '
         'chkAutoDell
         '
