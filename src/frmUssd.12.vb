@@ -8,6 +8,12 @@ Partial Public Class frmUssd
     Inherits System.Windows.Forms.Form
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+        btnRefresh.Enabled = False
+        RunRefresh(sender, e)
+        btnRefresh.Enabled = True
+    End Sub
+
+    Private Sub RunRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' With On Error Resume Next, a statement that raises an error is skipped and the next one
         ' runs. If the condition of an If raises, execution goes on at the first line inside its
         ' block, so the job inside that block still runs.
@@ -288,9 +294,8 @@ Partial Public Class frmUssd
         lblProgress.Text = "OK"
         lblProgress.BackColor = Color.LimeGreen
 
-        ' The button is enabled again and the progress label turns green only when the run reaches
-        ' this point. Every Exit Sub above it leaves the button disabled and the label red.
-        btnRefresh.Enabled = True
+        ' The progress label turns green only when the run reaches this point. Every Exit Sub
+        ' above it leaves the label red. The button is enabled again once the whole run returns.
         If chkStop.Checked = True Then Exit Sub
 
         ' The Tal2a route replaces the whole job list in the Else branch. When it is ticked, none
