@@ -17,7 +17,7 @@ Partial Public Class frmUssd
         ' Resume Next lets every remaining port be tried after one fails, and makes sure
         ' EnableCntl and the "OK" status at the end still run.
         On Error Resume Next
-        If lblNum1.Text.Trim() <> "" And lblNum2.Text.Trim() <> "" And lblNum3.Text.Trim() <> "" And lblNum4.Text.Trim() <> "" And lblNum5.Text.Trim() <> "" And lblNum6.Text.Trim() <> "" Then Exit Sub
+        If lblNum1.Text.StartsWith("01") And lblNum2.Text.StartsWith("01") And lblNum3.Text.StartsWith("01") And lblNum4.Text.StartsWith("01") And lblNum5.Text.StartsWith("01") And lblNum6.Text.StartsWith("01") Then Exit Sub
 
         DisableCntl()
         Application.DoEvents()
