@@ -207,14 +207,18 @@ Xexit:
         CommandRead2 = "#" : CommandRead3 = "#" : CommandRead4 = "#" : CommandRead5 = "#"
         Application.DoEvents()
         Dim X1 = 0.0
+        Dim strPend As String = ""
         Do
             Thread.Sleep(500)
-            Str1 = ppx.ReadExisting()
+            Str1 = strPend & ppx.ReadExisting() : strPend = ""
             ' Debug echo: with 205 in txt205, every raw read of 2 or more characters is logged.
             If Val(txt205.Text) = 205 And Len(Str1) >= 2 Then
                 txtInfo.Text = Str1 & vbCrLf & txtInfo.Text
             End If
-            If Str1.Contains("+CUSD:") Then
+            If UssdReplyCut(Str1) Then
+                ' The reply has not fully arrived yet; it is kept and joined to the next read.
+                strPend = Str1.Substring(Str1.IndexOf("+CUSD:"))
+            ElseIf Str1.Contains("+CUSD:") Then
                 indexP = Str1.IndexOf("+CUSD:")
                 ' This skips 9 characters: "+CUSD: " (7), the status digit and the comma. For
                 ' +CUSD: 0,"0627...",72 it leaves "0627...",72. The next comma then splits off the
@@ -244,8 +248,8 @@ Xexit:
                     If strX.Contains("لمعرفة رصيد الكاش") Then
                         ' Reads 10 characters starting one past "الحالي" (6 letters). Val takes
                         ' the leading number, so " 125.50 ..." gives 125.5. If fewer than 10
-                        ' characters remain, Substring throws and the function returns "#".
-                        indexP = strX.IndexOf("الحالي") : str1bx = Val(strX.Substring((indexP + 7), 10).Trim(Chr(34)))
+                        ' characters remain, only those are read.
+                        indexP = strX.IndexOf("الحالي") : str1bx = Val(Mid(strX, indexP + 8, 10).Trim(Chr(34)))
                         CommandRead = "1"
                         commandText = GetCommandCode(CommandRead)
                         ppx.WriteLine(commandText & vbCr)
@@ -255,7 +259,7 @@ Xexit:
                         ' The cash-back phrase is excluded so that this branch does not handle the
                         ' cash-back reply.
                         If strX.Contains("الحالي") And Not strX.Contains("رصيد الكاش باك الحال") Then
-                            indexP = strX.IndexOf("الحالي") : str1bx = Val(strX.Substring((indexP + 7), 10).Trim(Chr(34)))
+                            indexP = strX.IndexOf("الحالي") : str1bx = Val(Mid(strX, indexP + 8, 10).Trim(Chr(34)))
                             DisablePort(Exxc)
                             Exit Do
                         End If

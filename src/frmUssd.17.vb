@@ -74,8 +74,8 @@ lbl_Read_VC:
                 sLen = SV.IndexOf("الحالي")
                 ' Takes 10 characters starting one past the end of the marker word, and Val stops
                 ' at the first non-numeric character. If fewer than 10 characters remain,
-                ' Substring throws and the function returns "#".
-                nsCodX = Val(SV.Substring(sLen + 7, 10).Trim(Chr(34)))
+                ' only those are read.
+                nsCodX = Val(Mid(SV, sLen + 8, 10).Trim(Chr(34)))
                 GoTo Lbl_ExitFun_Bal
 
             ElseIf SV.Contains("ادخلته غير صحيح") Then

@@ -138,6 +138,16 @@ Public Class VfcSeriesTests
         End Using
     End Sub
 
+    'A reply that ends a few characters after the balance still gives it.
+    <Test>
+    Public Sub CashBalanceFromRunReadsAShortReply()
+        Using m = Sims("*9*13#|رصيد حسابك الحالي 80")
+            Dim f = Run(7, "chAutoGooo2")
+            Assert.That(f.lblBal1.Text, Iz.EqualTo("80"))
+            f.Hide()
+        End Using
+    End Sub
+
     'V9 from Run: the offered money gift is picked and counted.
     <Test>
     Public Sub GiftsFromRunTakeTheOfferedMoneyGift()
