@@ -509,7 +509,7 @@ L1:
         ' After the poll window runs out, "10" is sent directly in AT+CUSD form with data coding
         ' scheme 15, bypassing GetCommandCode. The port then closes without reading a reply.
         CDD = "10"
-        STR1 = "AT+CUSD=1," & CDD & ",15"
+        STR1 = "AT+CUSD=1," & Chr(34) & CDD & Chr(34) & ",15"
         GbVc5.WriteLine(STR1 & vbCr)
         Threading.Thread.Sleep(1000)
 L2:
@@ -673,6 +673,7 @@ L2016:
         On Error GoTo L1
         Dim STR1, STR2, STR22, CDD, SS, SV As String
         Dim il As Integer = 0
+        Dim iPos As Integer = 0
         Dim il205 As Integer = 0
         Dim bytesDcd As Byte()
         Dim iNoOfTimes, sAutoCho As Integer
@@ -706,11 +707,11 @@ L2016:
             End If
             If STR2.Contains("+CUSD: ") Then
                 STR22 = STR2
-                il = STR2.IndexOf("+CUSD: ")
-                STR22 = STR2.Substring(il + 10, STR2.Length - il - 10).Trim.Trim("o").Trim(vbCr).Trim(vbCrLf).Trim
+                iPos = STR2.IndexOf("+CUSD: ")
+                STR22 = STR2.Substring(iPos + 10, STR2.Length - iPos - 10).Trim.Trim("o").Trim(vbCr).Trim(vbCrLf).Trim
 
-                il = STR22.IndexOf(",")
-                SS = STR22.Substring(0, il).Trim.Trim(Chr(34)).Trim(",").Trim(Chr(34))
+                iPos = STR22.IndexOf(",")
+                SS = STR22.Substring(0, iPos).Trim.Trim(Chr(34)).Trim(",").Trim(Chr(34))
                 SS = SS.Trim(Chr(34)).Trim(",").Trim(Chr(34))
                 If SS.Length <= 3 Then GoTo next_1
                 If SS.Substring(0, 1) = "0" Then
