@@ -115,10 +115,12 @@ Partial Public Class frmUssd
         End If
         If chkStop.Checked = True Then Exit Sub
         If lblNum2.Text.Trim <> "" And chkCh2.Checked = True And Val(lblGiftV2.Text) > 0 Then
-            If chkUse365inprcss10.Checked = True And Val(lblGiftV2.Text) = 5 Then
-                EEs = 10
-            Else
-                EEs = CInt(Val(lblGiftV2.Text))
+            If XX1 = 0 Then
+                If chkUse365inprcss10.Checked = True And Val(lblGiftV2.Text) = 5 Then
+                    EEs = 10
+                Else
+                    EEs = CInt(Val(lblGiftV2.Text))
+                End If
             End If
             If I = 4 Then ResetUssdCodeVC(lblPort2)
             If I = 8 Or I = 12 Or I = 15 Then ResetUssdCode(lblPort2)
@@ -127,10 +129,12 @@ Partial Public Class frmUssd
         End If
         If chkStop.Checked = True Then Exit Sub
         If lblNum3.Text.Trim <> "" And chkCh3.Checked = True And Val(lblGiftV3.Text) > 0 Then
-            If chkUse365inprcss10.Checked = True And Val(lblGiftV3.Text) = 5 Then
-                EEs = 10
-            Else
-                EEs = CInt(Val(lblGiftV3.Text))
+            If XX1 = 0 Then
+                If chkUse365inprcss10.Checked = True And Val(lblGiftV3.Text) = 5 Then
+                    EEs = 10
+                Else
+                    EEs = CInt(Val(lblGiftV3.Text))
+                End If
             End If
             If I = 4 Then ResetUssdCodeVC(lblPort3)
             If I = 8 Or I = 12 Or I = 15 Then ResetUssdCode(lblPort3)
@@ -139,10 +143,12 @@ Partial Public Class frmUssd
         End If
         If chkStop.Checked = True Then Exit Sub
         If lblNum4.Text.Trim <> "" And chkCh4.Checked = True And Val(lblGiftV4.Text) > 0 Then
-            If chkUse365inprcss10.Checked = True And Val(lblGiftV4.Text) = 5 Then
-                EEs = 10
-            Else
-                EEs = CInt(Val(lblGiftV4.Text))
+            If XX1 = 0 Then
+                If chkUse365inprcss10.Checked = True And Val(lblGiftV4.Text) = 5 Then
+                    EEs = 10
+                Else
+                    EEs = CInt(Val(lblGiftV4.Text))
+                End If
             End If
             If I = 4 Then ResetUssdCodeVC(lblPort4)
             If I = 8 Or I = 12 Or I = 15 Then ResetUssdCode(lblPort4)
@@ -151,10 +157,12 @@ Partial Public Class frmUssd
         End If
         If chkStop.Checked = True Then Exit Sub
         If lblNum5.Text.Trim <> "" And chkCh5.Checked = True And Val(lblGiftV5.Text) > 0 Then
-            If chkUse365inprcss10.Checked = True And Val(lblGiftV5.Text) = 5 Then
-                EEs = 10
-            Else
-                EEs = CInt(Val(lblGiftV5.Text))
+            If XX1 = 0 Then
+                If chkUse365inprcss10.Checked = True And Val(lblGiftV5.Text) = 5 Then
+                    EEs = 10
+                Else
+                    EEs = CInt(Val(lblGiftV5.Text))
+                End If
             End If
             If I = 4 Then ResetUssdCodeVC(lblPort5)
             If I = 8 Or I = 12 Or I = 15 Then ResetUssdCode(lblPort5)
@@ -163,10 +171,12 @@ Partial Public Class frmUssd
         End If
         If chkStop.Checked = True Then Exit Sub
         If lblNum6.Text.Trim <> "" And chkCh6.Checked = True And Val(lblGiftV6.Text) > 0 Then
-            If chkUse365inprcss10.Checked = True And Val(lblGiftV6.Text) = 5 Then
-                EEs = 10
-            Else
-                EEs = CInt(Val(lblGiftV6.Text))
+            If XX1 = 0 Then
+                If chkUse365inprcss10.Checked = True And Val(lblGiftV6.Text) = 5 Then
+                    EEs = 10
+                Else
+                    EEs = CInt(Val(lblGiftV6.Text))
+                End If
             End If
             If I = 4 Then ResetUssdCodeVC(lblPort6)
             If I = 8 Or I = 12 Or I = 15 Then ResetUssdCode(lblPort6)
@@ -187,7 +197,7 @@ Partial Public Class frmUssd
         On Error GoTo er2
         Dim RES, TT, EE, EEx, EEy As String
         Dim DD() As Byte
-        Dim I, Y, XXs, N As Integer
+        Dim I, Y, XXs, N, P As Integer
         I = 0
         N = 0
         Dim x As New SerialPort
@@ -225,15 +235,15 @@ Partial Public Class frmUssd
         If InStr(RES, "+CUSD: ") > 0 Then
             EEx = RES
 
-            I = RES.IndexOf("+CUSD: ")
+            P = RES.IndexOf("+CUSD: ")
             ' Skips the 10 characters of a prefix such as +CUSD: 0," so the text starts at the
             ' payload.
-            EEx = RES.Substring(I + 10, RES.Length - I - 10).Trim.Trim(Chr(&H6F)).Trim(Chr(&HD)).Trim(Chr(&HD)).Trim
+            EEx = RES.Substring(P + 10, RES.Length - P - 10).Trim.Trim(Chr(&H6F)).Trim(Chr(&HD)).Trim(Chr(&HD)).Trim
 
             ' The payload ends at the first comma, before the coding field. With no comma,
             ' Substring throws and the error path goes to er2.
-            I = EEx.IndexOf(",")
-            EEy = EEx.Substring(0, I).Trim.Trim(Chr(&H22)).Trim(Chr(&H2C)).Trim(Chr(&H22))
+            P = EEx.IndexOf(",")
+            EEy = EEx.Substring(0, P).Trim.Trim(Chr(&H22)).Trim(Chr(&H2C)).Trim(Chr(&H22))
 
             EEy = EEy.Trim(Chr(&H22)).Trim(Chr(&H2C)).Trim(Chr(&H22))
             If Len(EEy) > 3 Then
