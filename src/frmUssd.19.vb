@@ -521,9 +521,9 @@ LoopXS:
 
         lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text)
         Application.DoEvents()
-        ' Moneytotrasfer is turned into text with the current culture, so 12.5 may be sent as
-        ' "12,5" under a comma-decimal culture.
-        mgmg = "*777*1*" & txtPassEC.Text & "*" & Moneytotrasfer & "*" & Tnumber & "*" & Tnumber & "*1#"
+        ' Moneytotrasfer is turned into text with the invariant culture, so 12.5 is sent as
+        ' "12.5" whatever the machine's culture.
+        mgmg = "*777*1*" & txtPassEC.Text & "*" & Moneytotrasfer.ToString(Globalization.CultureInfo.InvariantCulture) & "*" & Tnumber & "*" & Tnumber & "*1#"
         CmndCode = GetCommandCode(mgmg)
         SPGG.WriteLine(CmndCode & Chr(13))
         Thread.Sleep(800)

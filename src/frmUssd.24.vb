@@ -377,7 +377,7 @@ L3:
 
         ' The amount sent is the balance minus 2, floored. For example, 57.5 becomes 55.
         TR_Mony = Int(Val(EXmony) - 2)
-        ModelCommad = "*9*7*" & UssdCommand & "*" & TR_Mony.ToString & "#"
+        ModelCommad = "*9*7*" & UssdCommand & "*" & TR_Mony.ToString(Globalization.CultureInfo.InvariantCulture) & "#"
 
         ExStr = ModelCommad
         TRCD = GetCommandCode(ExStr)
@@ -440,7 +440,7 @@ TryAgain:
                 If Smsk = "" Then
                     If Smsk = "" And Mem1 = "" And Mem2 = "" And Mem3 = "" And Mem4 = "" Then
 
-                        ModelCommad = "*9*7*" & UssdCommand & "*" & TR_Mony.ToString & "#"
+                        ModelCommad = "*9*7*" & UssdCommand & "*" & TR_Mony.ToString(Globalization.CultureInfo.InvariantCulture) & "#"
 
                         ExStr = ModelCommad
                         TRCD = GetCommandCode(ExStr)
@@ -525,7 +525,7 @@ TryAgain:
                 ' window again.
                 If Smsk.Contains("+CUSD: 5") Or Smsk.Contains("unknown") Or Smsk.Contains("retry operation") Or Smsk.Contains("0053006500720076006900630065002000690073002000630075007200720065006E0074006C007900200075006E0061007600610069006C00610062006C0065") Then
 
-                    ModelCommad = "*9*7*" & UssdCommand & "*" & TR_Mony.ToString & "#"
+                    ModelCommad = "*9*7*" & UssdCommand & "*" & TR_Mony.ToString(Globalization.CultureInfo.InvariantCulture) & "#"
 
                     ExStr = ModelCommad
                     TRCD = GetCommandCode(ExStr)

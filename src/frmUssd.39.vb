@@ -619,7 +619,7 @@ L0:
             ' For example, with amount 100 the request becomes
             ' "#7115*7*<number>*100*1*<password>#". EEEvalue is concatenated as a Double, so 12.5
             ' is sent as "12.5".
-            mycommand = "#7115*7*" & UssdCommand & "*" & EEEvalue & "*1*" & txtOCPass.Text & "#"
+            mycommand = "#7115*7*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*" & txtOCPass.Text & "#"
             encodedString = GetCommandCode(mycommand)
 
             SerialPort1.WriteLine(encodedString & Chr(13))

@@ -479,9 +479,9 @@ ReSendAgin:
         Do
             Xlp1 = Xlp1 + 1
 
-            ' The amount is joined as a Double in the current culture, so 50 gives
-            ' "*666*2*<number>*50*<pass>#" and 12.5 would carry the culture's decimal separator.
-            CC = "*666*2*" & UssdCommand & "*" & VAlueToTransfer & "*" & txtTayerPass.Text.Trim & "#"
+            ' The amount is written in the invariant culture, so 50 gives
+            ' "*666*2*<number>*50*<pass>#" and 12.5 is sent as "12.5".
+            CC = "*666*2*" & UssdCommand & "*" & VAlueToTransfer.ToString(Globalization.CultureInfo.InvariantCulture) & "*" & txtTayerPass.Text.Trim & "#"
             CommnadCodX = GetCommandCode(CC)
             ' WriteLine adds SerialPort.NewLine after the explicit vbCr, so each command goes out
             ' ending in CR then the newline.

@@ -330,7 +330,7 @@ StartAgainTayer:
             lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text) & "(" & p & ")"
             ' This builds the request as #105*1*<number>*<amount>*1*1*<password>#, with the
             ' password taken from txtOTyrPass.
-            strt = "#105*1*" & UssdCommand & "*" & EEEvalue & "*1*1*" & txtOTyrPass.Text & "#"
+            strt = "#105*1*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*1*" & txtOTyrPass.Text & "#"
             Application.DoEvents()
             stz = GetCommandCode(strt)
             serialPort.WriteLine(stz & vbCr)

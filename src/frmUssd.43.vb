@@ -107,9 +107,9 @@ wait:
                         GoTo wait
                     End If
                     If inMsgClear.Contains("دخل المبلغ من") Then
-                        ' The Double is turned into text by implicit conversion, which follows the
-                        ' current culture, so 150 is sent as "150".
-                        msgTextConf = EEEvalue
+                        ' The Double is written in the invariant culture, so 150 is sent as "150"
+                        ' and 12.5 as "12.5".
+                        msgTextConf = EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture)
                         com = GetCommandCode(msgTextConf)
                         po.WriteLine(com & vbCr)
                         Threading.Thread.Sleep(500)

@@ -268,9 +268,9 @@ l100:
         ' parsed as the answer to this request.
         ReceivedText = Com01.ReadExisting
         Thread.Sleep(500)
-        ' EEEvalue.ToString follows the current culture, so a fractional amount may be written
-        ' with a comma, which would add a field to the USSD string.
-        XUssdRequest = "#106*1*" & UssdCommand & "*" & EEEvalue.ToString & "*1*1*" & txtOTyrPass.Text & "#"
+        ' EEEvalue is written in the invariant culture, so a fractional amount never carries a
+        ' comma, which would add a field to the USSD string.
+        XUssdRequest = "#106*1*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*1*" & txtOTyrPass.Text & "#"
         sMsg2 = "AT+CUSD=1,""" & XUssdRequest & """,15"
         ' WriteLine adds its own NewLine after the explicit vbCr, so the modem gets CR followed by
         ' LF.

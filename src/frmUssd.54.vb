@@ -163,7 +163,7 @@ Eror:
         Info = serport.ReadExisting
 StartTrans:
         ssR = ssR + 1
-        If TR_Mony = 0 Then Info = "*60#" Else Info = "*868*2*" & toNum & "*" & TR_Mony & "#"
+        If TR_Mony = 0 Then Info = "*60#" Else Info = "*868*2*" & toNum & "*" & TR_Mony.ToString(Globalization.CultureInfo.InvariantCulture) & "#"
         serport.WriteLine(GetCommandCode(Info) & Chr(13))
         Thread.Sleep(1000)
         lblProgress.Text = "Trans " & GetNumberByPort(port.Text) & "(" & ssR & ")"
