@@ -39,9 +39,9 @@ Public Class CData
         End Using
     End Sub
 
-    ' Quoted text passes unchanged; a #...# outside quotes holds a date the form wrote with
-    ' CStr, in the current culture, e.g. #12/15/2024# becomes '2024-12-15 00:00:00'.
+    ' Quoted text passes unchanged; a #...# outside quotes holds a date the form wrote month
+    ' first, as Jet reads it, e.g. #12/15/2024# becomes '2024-12-15 00:00:00'.
     Private Shared Function JetDates(ByVal sql As String) As String
-        Return Regex.Replace(sql, "'(?:[^']|'')*'|#([^#']*)#", Function(m) If(m.Groups(1).Success, "'" & Date.Parse(m.Groups(1).Value).ToString("yyyy-MM-dd HH:mm:ss") & "'", m.Value))
+        Return Regex.Replace(sql, "'(?:[^']|'')*'|#([^#']*)#", Function(m) If(m.Groups(1).Success, "'" & Date.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture).ToString("yyyy-MM-dd HH:mm:ss") & "'", m.Value))
     End Function
 End Class

@@ -207,7 +207,7 @@ L3:
         sql2 = sql2 + "(mobnum,xdate,enums,mobnum2)"
         sql2 = sql2 + "Values ("
         sql2 = sql2 + "'" + Replace(cardIDx, "'", "''") + "' , "
-        sql2 = sql2 & "#" & Today & "#, "
+        sql2 = sql2 & "#" & Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, "
         sql2 = sql2 & " " & Val(txtWorkID.Text) & "  , "
         sql2 = sql2 + "'" + Replace(Telnum, "'", "''") + "') "
 
@@ -249,7 +249,7 @@ vcTransDe:
         txtLoopSVC.Text = Val(txtLoopSVC.Text) + 1
         System.Threading.Thread.Sleep(1000)
         ReSetUssdOrder()
-        sw.Start()
+        sw.Restart()
         SetUssdOrderVcashTraInv()
         ' Busy-waits txtwait milliseconds while pumping messages, so the form stays responsive and
         ' chkStop can be ticked between rounds.
@@ -395,8 +395,8 @@ vcTransDe:
             lblProgress.Text = "Inactive function"
             Exit Sub
         End If
-        ' Only btnExnums_Click raises txtQtyDone, so it alone ends this loop.
-        Do While Val(txtQtyDone.Text) < 6
+        ' Only btnExnums_Click raises txtQtyDone. The loop ends at 6 or at the list size.
+        Do While Val(txtQtyDone.Text) < 6 And Val(txtQtyDone.Text) < lstNumbers.Items.Count
 
             bt_Click(sender, e)
             System.Threading.Thread.Sleep(500)

@@ -198,9 +198,9 @@ Partial Public Class frmUssd
         strexx = strexx & "(mobnum,xdate,evalue,enums)"
         strexx = strexx & "Values ("
         strexx = strexx & " '" & SqlText(eeTel) & "' , "
-        ' Today and EEx are turned into text with the current culture, so the date form and the
-        ' decimal separator follow the machine settings.
-        strexx = strexx & "#" & Today & "#, "
+        ' Today is written month/day/year inside the #...# literal. EEx is turned into text with
+        ' the current culture, so its decimal separator follows the machine settings.
+        strexx = strexx & "#" & Today.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, "
         strexx = strexx & " " & EEx & " , "
         strexx = strexx & "'" & SqlText(txtEproc.Text) & "') "
 
@@ -252,7 +252,7 @@ Partial Public Class frmUssd
         strexx = strexx & "(mobnum,xdate,evalue,accname,dateinf,dateyear,enums)"
         strexx = strexx & "Values ("
         strexx = strexx & " '" & SqlText(eeTel) & "' , "
-        strexx = strexx & "#" & Today & "#, "
+        strexx = strexx & "#" & Today.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#, "
         strexx = strexx & " " & EEx & " , "
         strexx = strexx & "'" & SqlText(txtOtransACC.Text) & "' , "
         ' Month and day digits are joined without padding. Example: 5 March gives 35, and 12
