@@ -24,6 +24,10 @@ Partial Public Class frmUssd
             End If
         End If
     End Sub
+    Private Function MasterInSlot1() As Boolean
+        If lblNum1.Text.Trim = "" Then Return False
+        Return (lblNum1.Text = txtMS01.Text) Or (lblNum1.Text = txtMS02.Text)
+    End Function
     Private Sub btnArrangIT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArrangIT.Click
         ' Either master number is accepted if it is exactly 11 characters after trimming. With
         ' neither, the arrangement stops before any slot is touched.
@@ -63,6 +67,7 @@ Partial Public Class frmUssd
         ' Every transfer sends from lblPort1, so the master line has to be moved into slot 1
         ' before any money is sent.
         btnArrangIT_Click(sender, e) : ReSetUssdOrder()
+        If Not MasterInSlot1() Then EnableCntl() : lblProgress.BackColor = Color.LimeGreen : Exit Sub
         lblProgress.Text = "تحويل فودافون كاش ماستر"
         If lblNum2.Text.Trim <> "" And chkCh2.Checked = True Then TransVCfromMsToNm(lblPort1, lblNum2, lblPort2, txtRet01, txtRet02, txtMoneyMS2)
         System.Windows.Forms.Application.DoEvents()
@@ -249,7 +254,9 @@ L0:     System.Windows.Forms.Application.DoEvents()
         ReSetUssdOrder()
         ' Slot 1 must hold the master before the pulls, because lblPort1 is passed as the master
         ' port to every TransVCfromMsToNmRS call.
-        btnArrangIT_Click(sender, e) : clock1.Start()
+        btnArrangIT_Click(sender, e)
+        If Not MasterInSlot1() Then EnableCntl() : lblProgress.BackColor = Color.LimeGreen : Exit Sub
+        clock1.Start()
         lblProgress.Text = "سحب فودافون كاش ماستر"
         If lblNum2.Text.Trim <> "" And chkCh2.Checked = True Then lblProgress.Text = "سحب فودافون كاش 2 " : System.Windows.Forms.Application.DoEvents() : TransVCfromMsToNmRS(lblPort1, lblNum2, lblPort2, txtRet02, txtMoneyMS2)
         If lblNum3.Text.Trim <> "" And chkCh3.Checked = True Then lblProgress.Text = "سحب فودافون كاش 3 " : System.Windows.Forms.Application.DoEvents() : TransVCfromMsToNmRS(lblPort1, lblNum3, lblPort3, txtRet03, txtMoneyMS3)

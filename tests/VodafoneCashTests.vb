@@ -29,6 +29,18 @@ Public Class VodafoneCashTests
         End Using
     End Sub
 
+    'A master number on none of the lines: line 1 sends nothing.
+    <Test>
+    Public Sub MasterTransferNeedsTheMasterOnALine()
+        Using m = Sims("*9*7*01000000002*50#|ادخل رقمك السري", "")
+            Dim f = Lines(3)
+            f.txtMS01.Text = "01000000009" : f.txtPassMs.Text = "1234" : f.txtMoneyMS2.Text = "50"
+            Helpers.Click(f.btnTransFromMS)
+            Assert.That(m.Log(0), Does.Not.Contain("*9*7*"))
+            f.Hide()
+        End Using
+    End Sub
+
     <Test>
     Public Sub PullSendsToTheMasterAndReadsTheBalanceLeft()
         Using m = Sims("", "*9*7*01000000001*20#|ادخل الرقم السري" & vbLf & "*9*7*01000000001*20#>606060|تم تحويل 20. لديك 80 جنيه في رصيد حسابك")
