@@ -8,7 +8,7 @@ Partial Public Class frmUssd
     Inherits Form
 
     Private Sub btnExport3_Click(sender As Object, e As EventArgs) Handles btnExport3.Click
-        ' Any COM or cell error jumps to x, which only resets the cursor and shows a message.
+        ' Any COM or cell error jumps to x, which closes Excel, resets the cursor and shows a message.
         On Error GoTo x
         Dim FFilename As String = ""
         Dim xlApp3 As Object
@@ -46,23 +46,29 @@ Partial Public Class frmUssd
         xlSheet3.Range("A" + newX.ToString).Value = "العدد"
         xlSheet3.Range("B" + newX.ToString).Value = txtOTotalTransQ.Text
 
-        If (newX > 1) Then
+        If (newX > 4) Then
             xlBook3.SaveAs(lblSavePath3.Text & ".xls")
         Else
             MsgBox("لا توجد اى ارقام ", MsgBoxStyle.Critical)
         End If
         xlBook3.Close()
+        xlApp3.Quit()
         releaseObject(xlApp3)
         releaseObject(xlBook3)
         releaseObject(xlSheet3)
         xlApp3 = Nothing
 
         Me.Cursor = Cursors.Default
-        If newX > 3 Then
+        If newX > 4 Then
             MsgBox("تم تصدير جميع العمليات بنجاح", MsgBoxStyle.Information)
         End If
         Exit Sub
 x:
+        If xlBook3 IsNot Nothing Then xlBook3.Close(False)
+        If xlApp3 IsNot Nothing Then
+            xlApp3.Quit()
+            releaseObject(xlApp3)
+        End If
         Me.Cursor = Cursors.Default
         MsgBox("حدث خطء", MsgBoxStyle.Critical)
 
@@ -281,6 +287,10 @@ fxc:
 
         Dim rString1, rString2, rString3, rString4 As String
         Dim loopc3 As Integer = 0
+        rString1 = "#"
+        rString2 = "#"
+        rString3 = "#"
+        rString4 = "#"
 
 ' loopc3 is declared above this label, so every GoTo StartAgain keeps its count. The limit below
 ' caps all restarts together at 9 passes.
@@ -291,11 +301,6 @@ StartAgain:
 
             lblProgress.Text = "Send " & GetNumberByPort(Exxc.Text) & "(" & loopc3 & ")"
             Application.DoEvents()
-
-            rString1 = "#"
-            rString2 = "#"
-            rString3 = "#"
-            rString4 = "#"
 
             Dim ik As Integer = 0
             ' Each pass makes up to 21 one-second reads (ik 0 to 20). After that the password is

@@ -11,6 +11,10 @@ Namespace Excel
     Public Class Application
         Public DisplayAlerts As Boolean = True
         Public ReadOnly Workbooks As New Workbooks
+
+        ' No process stands behind this object, so there is nothing to end.
+        Public Sub Quit()
+        End Sub
     End Class
 
     Public Class Workbooks
@@ -38,7 +42,7 @@ Namespace Excel
             File.WriteAllText(fileName, Sheet.AsText())
         End Sub
 
-        Public Sub Close()
+        Public Sub Close(Optional ByVal saveChanges As Object = Nothing)
         End Sub
     End Class
 
