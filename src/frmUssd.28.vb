@@ -157,8 +157,8 @@ Partial Public Class frmUssd
     End Sub
 
     Private Sub btnExport2_Click(sender As Object, e As EventArgs) Handles btnExport2.Click
-        ' Any COM or file error jumps to the handler, which restores the cursor and shows a
-        ' generic message.
+        ' Any COM or file error jumps to the handler, which closes Excel, restores the cursor and
+        ' shows a generic message.
         On Error GoTo err_handler
         Dim sTmp = ""
         Dim oExcel, oBook, oSheet
@@ -191,12 +191,13 @@ Partial Public Class frmUssd
         m = m + 1
         oSheet.Range("A" & m.ToString).Value = "اجمالى"
         oSheet.Range("B" & m.ToString).Value = lblQryTotal.Text
-        If m > 1 Then
+        If m > 3 Then
             oBook.SaveAs(lblSavePath.Text & ".xls")
         Else
             MsgBox("لا توجد اى ارقام ", MsgBoxStyle.Critical)
         End If
         oBook.Close()
+        oExcel.Quit()
         releaseObject(oExcel)
         releaseObject(oBook)
         releaseObject(oSheet)
@@ -207,6 +208,11 @@ Partial Public Class frmUssd
         If m > 3 Then MsgBox("تم تصدير جميع الارقام بنجاح", MsgBoxStyle.Information)
         Exit Sub
 err_handler:
+        If oBook IsNot Nothing Then oBook.Close(False)
+        If oExcel IsNot Nothing Then
+            oExcel.Quit()
+            releaseObject(oExcel)
+        End If
         Cursor = Cursors.Default
         MsgBox("حدث خطء", MsgBoxStyle.Critical)
         Exit Sub
