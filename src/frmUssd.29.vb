@@ -295,6 +295,13 @@ Loop_:
                 Exit For
             End If
             If response.Contains("+CUSD: ") Then
+                ' A reply split across reads is joined with the following reads, using up the
+                ' remaining reads of this pass, until the comma after the payload arrives.
+                Do While UssdReplyCut(response) And Count2 < 7
+                    Count2 = Count2 + 1
+                    Threading.Thread.Sleep(700)
+                    response = response & selCurrentPort.ReadExisting()
+                Loop
                 sValue1 = response
                 intCurr = response.IndexOf("+CUSD: ")
                 sValue1 = response.Substring(intCurr + 10, response.Length - intCurr - 10).Trim().Trim("o").Trim(vbCrLf).Trim(vbCr).Trim()
