@@ -28,7 +28,7 @@ Partial Public Class frmUssd
 
         ' Val returns 0 for empty or non-numeric text, so both are rejected here. "50abc" gives
         ' 50.
-        If Val(txtVCForceMony.Text) = 0 Then
+        If Val(txtVCForceMony.Text) <= 0 Then
             MsgBox("حدد مبلغ الشحن")
             Exit Sub
         End If
