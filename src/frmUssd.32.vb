@@ -55,12 +55,14 @@ Partial Public Class frmUssd
         End If
 
 
+        Dim MonyMnStart As String = txtMonyMn.Text
         txtLoopS.Text = "0"
 
 LLOOP:
 
         txtLoopS.Text = Val(txtLoopS.Text) + 1
         RepeatVC = 0
+        txtMonyMn.Text = MonyMnStart
 
         ' DoEvents keeps the form responsive, so clicks on chkStop are seen between steps.
         Application.DoEvents()
@@ -485,8 +487,8 @@ SKIPTRANS:
         End If
 
         ' The main line rotates for the next round. With ckUseNextMain on, the next-main number
-        ' becomes the main and the box is cleared. The 11-digit check on it runs only once before
-        ' the first round, so later rounds can start with it empty.
+        ' becomes the main and the box is cleared. The 11-digit check on it runs again before
+        ' each later round starts.
         If ckUseNextMain.Checked Then
             lblMain.Text = txtCashNextMaster.Text
             txtCashNextMaster.Text = ""
@@ -557,6 +559,10 @@ SKIPALL:
         ' txtLoopS is bumped at the start of every round, so the number of rounds equals txtLoopF.
         ' A txtLoopF of 0 or 1 still gives one round.
         If Val(txtLoopS.Text) < Val(txtLoopF.Text) Then
+            If (txtCashNextMaster.Text.Trim.Length <> 11) And ckUseNextMain.Checked Then
+                MsgBox("حدد رقم كاش لسحب الرصيد علية - الاساسى التالى")
+                Exit Sub
+            End If
             GoTo LLOOP
         End If
 
