@@ -166,6 +166,31 @@ Partial Public Class frmUssd
             If chkStop.Checked Then
                 Exit Do
             End If
+            If lblNum3.Text.Trim = "" And chkCh2.Checked Then
+
+                Do While Val(lblChargeDone2.Text) < 3
+                    SetUssdOrderVcashTraVXPVaryGiftTosame(lblPort2, 10)
+                    Application.DoEvents()
+                    If chkStop.Checked Then GoTo FF
+                Loop
+
+                If seres = 4 Then ResetUssdCodeVC(lblPort2)
+                If seres = 5 Or seres = 15 Then ResetUssdCode(lblPort2)
+                ApplyUssdCodeVC_Mex(lblPort2, txtCashNextMaster.Text, cknull, 1)
+                If Not chkCh2.Checked Then
+                    If ckTransP.Checked Then
+                        txtMonyMn.Text = Val(txtMonyMn.Text) - Val(txtTransP.Text)
+                        If Val(txtMonyMn.Text) < 5 Then
+                            Exit Do
+                        End If
+                    End If
+                    seres = 0
+                End If
+                Application.DoEvents()
+            End If
+            If chkStop.Checked Then
+                Exit Do
+            End If
             If lblNum4.Text.Trim <> "" And chkCh3.Checked Then
 
                 Do While Val(lblChargeDone3.Text) < 3
