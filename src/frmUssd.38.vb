@@ -282,7 +282,7 @@ L2:
         Dim strClPWD As String
         ' Layout: #7115*31*<PIN>*2*<target>*<amount>*1*1#. For target 0123 and amount 50 the tail
         ' reads *2*0123*50*1*1#. The button handler only requires the PIN to be 6 characters.
-        strClPWD = "#7115*31*" & txtOCPass.Text & "*2*" & Etransnumberto & "*" & EEvaltocharge & "*1*1#"
+        strClPWD = "#7115*31*" & txtOCPass.Text.Trim & "*2*" & Etransnumberto & "*" & EEvaltocharge & "*1*1#"
         Str5991 = encoding_mod.GetCommandCode(strClPWD)
         WritePortX.WriteLine(Str5991 & vbCr)
 L1:
@@ -317,10 +317,12 @@ L1:
         Application.DoEvents()
 
         Dim f As Integer
+        Dim pend As String = ""
         For f = 0 To 50
             If chkStop.Checked Then Exit For
             System.Threading.Thread.Sleep(500)
-            resp = WritePortX.ReadExisting
+            resp = pend & WritePortX.ReadExisting
+            pend = ""
             If Val(txt205.Text) = 205 And Len(resp) >= 2 Then txtInfo.Text = resp & vbCrLf & txtInfo.Text
 
             ' Same hex stop case as the first variant. Here it also ticks chkStop, which halts
@@ -339,6 +341,7 @@ L1:
                 Str5991 = resp.Substring(i + 10, resp.Length() - i - 10)
                 Str5991 = Str5991.Trim.Trim("o").Trim(vbCr).Trim(vbCr).Trim
                 i = Str5991.IndexOf(",")
+                If UssdReplyCut(resp) Then pend = resp : GoTo L0
                 grep = Str5991.Substring(0, i)
 
                 grep = grep.Trim.Trim("""").Trim(",").Trim("""")

@@ -277,7 +277,7 @@ L1:
         System.Threading.Thread.Sleep(500)
 
         ' The password from txtOCPass is placed in the USSD string itself.
-        mycommand = "#7115*81*" & txtOCPass.Text & "#"
+        mycommand = "#7115*81*" & txtOCPass.Text.Trim & "#"
         encodedString = GetCommandCode(mycommand)
         SerialPort1.WriteLine(encodedString & Chr(13))
         System.Threading.Thread.Sleep(250)
@@ -421,7 +421,7 @@ L0:
                         SerialPort1.WriteLine(mycoding & Chr(13))
                         System.Threading.Thread.Sleep(500)
 
-                        mycommand = "#7115*81*" & txtOCPass.Text & "#"
+                        mycommand = "#7115*81*" & txtOCPass.Text.Trim & "#"
                         mycoding = GetCommandCode(mycommand)
                         SerialPort1.WriteLine(mycoding & Chr(13))
                         System.Threading.Thread.Sleep(250)
@@ -454,7 +454,7 @@ L1:
                 ' marks all four with "#" again.
                 If strInput = "" Then
                     If strInput = "" And taks1 = "" And taks2 = "" And taks3 = "" And taks4 = "" Then
-                        mycommand = "#7115*81*" & txtOCPass.Text & "#"
+                        mycommand = "#7115*81*" & txtOCPass.Text.Trim & "#"
                         mycoding = GetCommandCode(mycommand)
                         SerialPort1.WriteLine(mycoding & Chr(13))
                         System.Threading.Thread.Sleep(2000)
@@ -479,7 +479,7 @@ L1:
                 ' A "retry operation" reply resends the request and resets the silence history as
                 ' well.
                 If strInput.Contains("retry operation") Then
-                    mycommand = "#7115*81*" & txtOCPass.Text & "#"
+                    mycommand = "#7115*81*" & txtOCPass.Text.Trim & "#"
                     mycoding = GetCommandCode(mycommand)
                     SerialPort1.WriteLine(mycoding & Chr(13))
                     System.Threading.Thread.Sleep(2000)
@@ -619,7 +619,7 @@ L0:
             ' For example, with amount 100 the request becomes
             ' "#7115*7*<number>*100*1*<password>#". EEEvalue is concatenated as a Double, so 12.5
             ' is sent as "12.5".
-            mycommand = "#7115*7*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*" & txtOCPass.Text & "#"
+            mycommand = "#7115*7*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*" & txtOCPass.Text.Trim & "#"
             encodedString = GetCommandCode(mycommand)
 
             SerialPort1.WriteLine(encodedString & Chr(13))

@@ -249,7 +249,7 @@ wait:
                         If cyclesCount <= 1 Then GoTo restart
                     End If
                     If inMsgClear.Contains("الرقم السري") Then
-                        msgTextConf = txtOCPass.Text
+                        msgTextConf = txtOCPass.Text.Trim
                         com = GetCommandCode(msgTextConf)
                         po.WriteLine(com & vbCr)
                         Threading.Thread.Sleep(1000)
@@ -407,7 +407,7 @@ wait:
                         If cyclesCount <= 2 Then GoTo restart
                     End If
                     If inMsgClear.Contains("سري لتأكيد العم") Then
-                        msgTextConf = txtOCPass.Text
+                        msgTextConf = txtOCPass.Text.Trim
                         com = GetCommandCode(msgTextConf)
                         po.WriteLine(com & vbCr)
                         Threading.Thread.Sleep(1000)

@@ -214,7 +214,7 @@ Partial Public Class frmUssd
             EEcount = EEcount + 1
             ' Sent as #7115*7*target*amount*1*PIN#. Because the amount was passed through Int,
             ' 50.9 is sent as 50.
-            Resp = "#7115*7*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*" & txtOCPass.Text & "#"
+            Resp = "#7115*7*" & UssdCommand & "*" & EEEvalue.ToString(Globalization.CultureInfo.InvariantCulture) & "*1*" & txtOCPass.Text.Trim & "#"
 
             comSerial = GetCommandCode(Resp)
             serialPort.WriteLine(comSerial & vbCr)

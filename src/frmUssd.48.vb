@@ -85,7 +85,7 @@ L0:
         i += 1
         ' For an amount of 50 the code ends "*50*1*1#". The password and target number are placed
         ' in the code as typed.
-        ussdcode = "#7115*31*" + txtOCPass.Text + "*2*" + Etransnumberto + "*" + CStr(EEvaltocharge) + "*1*1#"
+        ussdcode = "#7115*31*" + txtOCPass.Text.Trim + "*2*" + Etransnumberto + "*" + CStr(EEvaltocharge) + "*1*1#"
         Dim CmmndCodeEr As String
         CmmndCodeEr = encoding_mod.GetCommandCode(ussdcode)
         respObj.WriteLine(CmmndCodeEr + vbCr)
