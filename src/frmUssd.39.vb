@@ -21,6 +21,7 @@ Partial Public Class frmUssd
 
         Dim byteArr As Byte()
         Dim CountIndex As Integer
+        Dim Index1 As Integer
         Dim Errorcount As Integer
         Dim maxc As Integer
         Dim SerialPort1 As New SerialPort
@@ -73,14 +74,14 @@ Partial Public Class frmUssd
 
             If strInput.Contains("+CUSD: ") Then
                 strInput1 = strInput
-                CountIndex = strInput.IndexOf("+CUSD: ")
+                Index1 = strInput.IndexOf("+CUSD: ")
                 ' The offset of 10 skips the prefix "+CUSD: " plus the status digit, comma and
                 ' opening quote. For example, "+CUSD: 1,\"0645...\",72" leaves "0645...\",72", and
                 ' the text before the first comma is the payload.
-                strInput1 = strInput.Substring(CountIndex + 10, strInput.Length - CountIndex - 10).Trim.Trim("o").Trim(vbCrLf).Trim(vbCr).Trim
-                CountIndex = strInput1.IndexOf(",")
+                strInput1 = strInput.Substring(Index1 + 10, strInput.Length - Index1 - 10).Trim.Trim("o").Trim(vbCrLf).Trim(vbCr).Trim
+                Index1 = strInput1.IndexOf(",")
 
-                httpString = strInput1.Substring(0, CountIndex).Trim.Trim(Chr(34)).Trim(",").Trim(Chr(34))
+                httpString = strInput1.Substring(0, Index1).Trim.Trim(Chr(34)).Trim(",").Trim(Chr(34))
 
                 httpString = httpString.Trim(Chr(34)).Trim(",").Trim(Chr(34))
 
@@ -116,7 +117,7 @@ Partial Public Class frmUssd
                 ' 30 characters picks 1 and a later match picks 2. With errcount 1 the picks are 2
                 ' and 3, with errcount 2 they are 4 and 5, and with errcount 3 it is 5. Every
                 ' claim is recorded with value 50.
-                If CompletePhoneNumber.Substring(0, 30).Contains("فلوس") And errcount = 0 Then
+                If Mid(CompletePhoneNumber, 1, 30).Contains("فلوس") And errcount = 0 Then
                     mycommand = "1"
                     mycoding = GetCommandCode(mycommand)
                     SerialPort1.WriteLine(mycoding & Chr(13))
@@ -133,7 +134,7 @@ Partial Public Class frmUssd
                     OutBoxDrop(Exxc, "تاكيد استقبال")
                     Inc_Gift_CountON(Exxc, 50)
                     Exit Do
-                ElseIf CompletePhoneNumber.Substring(0, 30).Contains("فلوس") And errcount = 1 Then
+                ElseIf Mid(CompletePhoneNumber, 1, 30).Contains("فلوس") And errcount = 1 Then
                     mycommand = "2"
                     mycoding = GetCommandCode(mycommand)
                     SerialPort1.WriteLine(mycoding & Chr(13))
@@ -149,7 +150,7 @@ Partial Public Class frmUssd
                     OutBoxDrop(Exxc, "تاكيد استقبال")
                     Inc_Gift_CountON(Exxc, 50)
                     Exit Do
-                ElseIf CompletePhoneNumber.Substring(0, 30).Contains("فلوس") And errcount = 2 Then
+                ElseIf Mid(CompletePhoneNumber, 1, 30).Contains("فلوس") And errcount = 2 Then
                     mycommand = "4"
                     mycoding = GetCommandCode(mycommand)
                     SerialPort1.WriteLine(mycoding & Chr(13))
