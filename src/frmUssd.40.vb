@@ -49,7 +49,7 @@ Partial Public Class frmUssd
         ' following check can see it.
         Application.DoEvents()
 
-        If chkStop.Checked = True Then Exit Sub
+        If chkStop.Checked = True Then GoTo EndOC7
 
         ' An empty slot must not send money, so its box is cleared before the chain runs.
         If lblNum1.Text.Trim = "" Then chkCh1.Checked = False
@@ -73,7 +73,7 @@ Partial Public Class frmUssd
         lblGiftV5.Text = "0"
         lblGiftV6.Text = "0"
 
-        If chkStop.Checked = True Then Exit Sub
+        If chkStop.Checked = True Then GoTo EndOC7
 
 
 
@@ -92,7 +92,7 @@ Retry7:
 
         Application.DoEvents()
 
-        If chkStop.Checked = True Then Exit Sub
+        If chkStop.Checked = True Then GoTo EndOC7
         Application.DoEvents()
 
         ' Paired with btnSA_Click at Stp7, which runs once at the end of each cycle.
@@ -289,12 +289,13 @@ Stp7:
         Application.DoEvents()
         ' The counter is set to 1 on the first pass through Retry7. A limit of 3 therefore runs
         ' cycles 1, 2 and 3 and then stops. A limit of 0 or less still runs one cycle.
-        If Val(txtLoopSSDOCPaySr.Text) < Val(txtLoopFSDOCPAYSr.Text) Then
+        If Val(txtLoopSSDOCPaySr.Text) < Val(txtLoopFSDOCPAYSr.Text) And Val(txtOCValue.Text) >= 5 Then
             If chkStop.Checked = False Then
                 GoTo Retry7
             End If
         End If
 
+EndOC7:
         EnableCntl()
         lblProgress.BackColor = Color.LimeGreen
         lblProgress.Text = "OK"
