@@ -38,6 +38,8 @@ Partial Public Class frmUssd
         ' or "E" is 0, which fails the >= 1 check, so that line is skipped.
         Call btnTayerGetBal_Click(sender, e)
         Call btnSA_Click(sender, e)
+        DisableCntl()
+        lblProgress.BackColor = Color.Red
 
         Do
             yy = yy + 1
@@ -516,6 +518,11 @@ RedDataLop:
                 End If
 
                 If RedData.Contains("+CUSD: ") Then
+                    Do While UssdReplyCut(RedData) And CntLop <= 10
+                        Thread.Sleep(500)
+                        RedData = RedData & ocomPort.ReadExisting()
+                        CntLop = CntLop + 1
+                    Loop
                     ResSt = RedData
                     ocXXO = RedData.IndexOf("+CUSD: ")
                     ' "+CUSD: " is 7 characters, so +10 skips the status digit and comma. In
@@ -575,10 +582,11 @@ RedDataLop:
                             Exit Do
                         End If
 
-                        ' These replies end only this attempt. The port stays enabled and the
-                        ' caller may try again.
+                        ' The first reply ends only this attempt. The port stays enabled and the
+                        ' caller may try again. The incorrect-entry reply also sets chkStop.
                         If BalSt.Contains("لا يمكن إتمام العملية") Or
                         BalSt.Contains("غير صحيح") Then
+                            If BalSt.Contains("غير صحيح") Then chkStop.Checked = True
                             Application.DoEvents()
                             Exit Do
                         End If
@@ -641,6 +649,7 @@ L2:
 ' Every exit, including runtime errors caught by On Error, ends here, so the port is closed on
 ' each call.
 L3:
+        If Err.Number <> 0 Then OutBoxDrop(Exxc, Err.Description)
         ocomPort.Close()
         ocomPort.Dispose()
         ocomPort = Nothing

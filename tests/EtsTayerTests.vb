@@ -132,6 +132,19 @@ Public Class EtsTayerTests
         End Using
     End Sub
 
+    'A wrong PIN on the first hop ticks Stop: the code goes once.
+    <Test>
+    Public Sub TayerChainStopsOnAWrongPin()
+        Using m = Sims("VVV", "*666*2*01000000002*50*1234#" & vbTab & "الرقم السري غير صحيح" & vbTab & "0", "", "")
+            Dim f = Run(11, Sub(x)
+                                x.ckbtnTayerSeries.Checked = True : x.lblTayerMain.Text = "01000000001" : x.txtTayerNextMain.Text = "01000000009"
+                                x.txtTayerValue.Text = "50" : x.txtTayerPass.Text = "1234" : x.ckTayerSub.Checked = False : x.chbeep.Checked = False
+                            End Sub)
+            Assert.That({Sent(m, 0).Count(Function(s) s.StartsWith("*666*2*")), f.chkStop.Checked}, Iz.EqualTo({1, True}))
+            f.Hide()
+        End Using
+    End Sub
+
     <Test>
     Public Sub TayerSwapExchangesTheMainAndTheNextMain()
         Dim f = Helpers.OpenForm(11)
