@@ -307,6 +307,7 @@ EndTayerSeries:
         Dim n As Integer
 
         Dim AutoResp As String
+        Dim pend As String = ""
         Dim serialPort As System.IO.Ports.SerialPort
         ' A fresh SerialPort is opened on each call with the class's default line settings. The
         ' code at the error label closes it both after normal completion and after a runtime
@@ -323,7 +324,7 @@ EndTayerSeries:
         p = 0
 
         ' Values below 1 are not sent.
-        If EEEvalue < 1 Then Exit Sub
+        If EEEvalue < 1 Then GoTo Err_ApplyUssdCodeOCMexMaster
 StartAgainTayer:
         Do
             p = p + 1
@@ -355,11 +356,14 @@ Readresponse:
                     If Val(txt205.Text) = 205 And Len(stx) >= 2 Then
                         txtInfo.Text = stx & vbNewLine & txtInfo.Text
                     End If
+                    stx = pend & stx : pend = ""
 
                     If stx.Contains("D9775D0E9297E3F5F29C0E4ACF41E272DA7D06C1E5EF71793E2F931B") Then
                         OutBoxDrop(Exxc, "Your request is being processed")
                         Application.DoEvents()
                         Exit Do
+                    ElseIf UssdReplyCut(stx) Then
+                        pend = stx
                     ElseIf stx.Contains("+CUSD: ") Then
                         sty = stx
 
