@@ -59,12 +59,13 @@ wait:
             If inMsg.Contains("+CUSD: ") Then
                 inMsgbefor = inMsg
                 indexcusd = inMsg.IndexOf("+CUSD: ")
+                If inMsg.IndexOf(",", indexcusd) < 0 Then GoTo L2
                 ' Skips the 7 characters of "+CUSD: " plus the status digit, the comma and the
                 ' opening quote, so for +CUSD: 1,"00480069",15 the text starts at 00480069.
                 inMsgClear = inMsg.Substring(indexcusd + 10, inMsg.Length - indexcusd - 10)
                 inMsgClear = inMsgClear.Trim.Trim("o").Trim(vbCrLf).Trim(vbCr).Trim
-                ' The comma before the coding-scheme field ends the payload. A reply with no such
-                ' comma makes Substring throw, which ends the call through L3.
+                ' The comma before the coding-scheme field ends the payload. A reply with a status
+                ' comma but no such comma makes Substring throw, which ends the call through L3.
                 indexcusd = inMsgClear.IndexOf(",")
                 inMsgClear = inMsgClear.Substring(0, indexcusd).Trim.Trim(Chr(34)).Trim(",").Trim(Chr(34))
                 inMsgClear = inMsgClear.Trim(Chr(34)).Trim(",").Trim(Chr(34))
@@ -226,6 +227,7 @@ wait:
             If inMsg.Contains("+CUSD: ") Then
                 inMsgbefor = inMsg
                 indexcusd = inMsg.IndexOf("+CUSD: ")
+                If inMsg.IndexOf(",", indexcusd) < 0 Then GoTo L2
                 inMsgClear = inMsg.Substring(indexcusd + 10, inMsg.Length - indexcusd - 10)
                 inMsgClear = inMsgClear.Trim.Trim("o").Trim(vbCrLf).Trim(vbCr).Trim
                 indexcusd = inMsgClear.IndexOf(",")
@@ -387,6 +389,7 @@ wait:
             If inMsg.Contains("+CUSD: ") Then
                 inMsgbefor = inMsg
                 indexcusd = inMsg.IndexOf("+CUSD: ")
+                If inMsg.IndexOf(",", indexcusd) < 0 Then GoTo L2
                 inMsgClear = inMsg.Substring(indexcusd + 10, inMsg.Length - indexcusd - 10)
                 inMsgClear = inMsgClear.Trim.Trim("o").Trim(vbCrLf).Trim(vbCr).Trim
                 indexcusd = inMsgClear.IndexOf(",")
@@ -565,9 +568,7 @@ L3:
         ' Discards anything already buffered so an old reply is not parsed as the answer to this
         ' dial.
         inMsg = po.ReadExisting()
-        ' Each call clears its own total, so after several passes the label holds only the last
-        ' call's sum.
-        EEgifttotal.Text = ""
+        ' The total is kept across calls, so each pass adds to the sum of earlier passes.
 
 ' Each accepted offer jumps back here and redials #365#, so offers are claimed one per session.
 read1:
@@ -587,6 +588,7 @@ wait:
                 txtInfo.Text = inMsg & vbCrLf & txtInfo.Text
             End If
             If inMsg.Contains("+CUSD:") Then
+                If inMsg.IndexOf(",", inMsg.IndexOf("+CUSD:")) < 0 Then GoTo L1
 
                 If inMsg.Contains("+CUSD: 0") Then
                     indexcusd = inMsg.IndexOf("+CUSD: 0")
@@ -751,7 +753,7 @@ L2:
         If lblNum5.Text.Length = 11 Then tempStr = lblNum5.Text & vbCrLf & tempStr
         If lblNum6.Text.Length = 11 Then tempStr = lblNum6.Text & vbCrLf & tempStr
         txtInfo.Text = "OK in Clipboard"
-        Clipboard.SetText(tempStr)
+        If tempStr <> "" Then Clipboard.SetText(tempStr)
     End Sub
 
     Private Sub lblOCvsub_Click(sender As Object, e As EventArgs) Handles lblOCvsub.Click
