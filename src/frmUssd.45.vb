@@ -128,6 +128,11 @@ Partial Public Class frmUssd
                 End If
                 Exit Do
             Loop
+            If chk1 = True And txtRet01.Text.Contains("تم الايداع بنجاح") = False Then
+                chk1 = True
+            Else
+                chk1 = False
+            End If
             If chk2 = True And txtRet02.Text.Contains("تم الايداع بنجاح") = False Then
                 chk2 = True
             Else
@@ -156,7 +161,7 @@ Partial Public Class frmUssd
             If SlpTime >= 1000 Then
                 Exit Do
             End If
-            If chk2 = False And chk3 = False And chk4 = False And chk5 = False And chk6 = False Then Exit Do
+            If chk1 = False And chk2 = False And chk3 = False And chk4 = False And chk5 = False And chk6 = False Then Exit Do
             SlpTime = SlpTime + 500
         Loop
 l0:
@@ -387,7 +392,10 @@ l1:
         DisableCntl()
         lblProgress.Text = "Orange Input "
         Application.DoEvents()
-        If chkStop.Checked = True Then Exit Sub
+        If chkStop.Checked = True Then
+            EnableCntl()
+            Exit Sub
+        End If
         ArrangOClinesMaster()
         Application.DoEvents()
 
@@ -556,7 +564,10 @@ l1:
         lblProgress.BackColor = Color.Red
         DisableCntl()
         lblProgress.Text = "Orange Input "
-        If chkStop.Checked = True Then Exit Sub
+        If chkStop.Checked = True Then
+            EnableCntl()
+            Exit Sub
+        End If
         btnUssdReset_Click(sender, e)
         Dim chk1 As Boolean = chkCh1.Checked
         Dim chk2 As Boolean = chkCh2.Checked
