@@ -51,7 +51,7 @@ L0:
             ' Entering 205 in txt205 turns on tracing: every raw read of two or more characters is
             ' prepended to txtInfo.
             If Val(txt205.Text) = 205 And Len(ussdResponse) >= 2 Then txtInfo.Text = ussdResponse & vbCrLf & txtInfo.Text
-            If ussdResponse.Contains("+CUSD:") Then
+            If ussdResponse.Contains("+CUSD:") AndAlso Not ussdResponse.Contains("+CUSD: 2") Then
                 Application.DoEvents()
                 ' A "+CUSD: 0" reply is searched for first. Any other reply containing "+CUSD:" is
                 ' located by "+CUSD: 1".
@@ -366,7 +366,7 @@ L11:
             Thread.Sleep(700)
             ussdResponse = spUssdPort.ReadExisting
             If Val(txt205.Text) = 205 And Len(ussdResponse) >= 2 Then txtInfo.Text = ussdResponse & vbCrLf & txtInfo.Text
-            If ussdResponse.Contains("+CUSD:") Then
+            If ussdResponse.Contains("+CUSD:") AndAlso Not ussdResponse.Contains("+CUSD: 2") Then
                 Application.DoEvents()
                 If ussdResponse.Contains("+CUSD: 0") Then
                     codeStartingPos = ussdResponse.IndexOf("+CUSD: 0")
@@ -429,7 +429,7 @@ L2:
             MsgBox("حدد مبلغ للتحويل من فضلك")
             Exit Sub
         End If
-        If lblNum1.Text.Trim.Substring(0, 3) = "011" And lblNum2.Text.Trim.Substring(0, 3) = "010" Then
+        If lblNum1.Text.Trim.StartsWith("011") And lblNum2.Text.Trim.StartsWith("010") Then
             If txtPassEC.Text.Trim.Length <> 6 Then
                 MsgBox("ادخل باسورد الكاش")
                 Exit Sub
