@@ -400,7 +400,7 @@ RepeatUssd:
             If chkStop.Checked = True Then Exit For
             AppliedOK = SPort.ReadExisting
             If Val(txt205.Text) = 205 And Len(AppliedOK) >= 2 Then txtInfo.Text = AppliedOK & vbCrLf & txtInfo.Text
-            If AppliedOK.Contains("+CUSD: ") Then
+            If AppliedOK.Contains("+CUSD: 0") Or AppliedOK.Contains("+CUSD: 1") Then
                 If AppliedOK.Contains("+CUSD: 0") Then
                     idxx = AppliedOK.IndexOf("+CUSD: 0")
                 Else
@@ -473,6 +473,7 @@ L1:
                 chkCh4.Checked = Ch4
                 chkCh5.Checked = Ch5
                 chkCh6.Checked = Ch6
+                LoopCtr = 0
                 ReSetUssdOrder()
                 Do
                     LoopCtr = LoopCtr + 1
@@ -492,8 +493,8 @@ L1:
                     If lblNum6.Text.Trim <> "" And chkCh6.Checked Then ApplyUssdOCGIFTS58Ret(lblPort6)
                     If chkStop.Checked = True Then Exit Do
                     ' The USSD order is reset on the 2nd, 5th and 8th pass, and LoopCtr above 10
-                    ' ends the inner loop. LoopCtr is declared outside the outer loop and is never
-                    ' reset.
+                    ' ends the inner loop. LoopCtr is reset to 0 at the start of each outer
+                    ' round.
                     If LoopCtr = 2 Or LoopCtr = 5 Or LoopCtr = 8 Then
                         ReSetUssdOrder()
                         Application.DoEvents()
