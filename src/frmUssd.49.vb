@@ -662,7 +662,7 @@ L02:
 
             ' The error test comes first, so a read holding both an error and OK is reported as
             ' Error.
-            If Mstr01.Contains("+CMS ERROR: 500") Then
+            If Mstr01.Contains("+CMS ERROR:") Then
                 OutBoxDropCon(Exxc.Text, "Error")
                 GoTo L0
             End If
