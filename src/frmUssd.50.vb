@@ -49,7 +49,7 @@ Partial Public Class frmUssd
             ResponseStr = ASerialPort.ReadExisting
             ' The error check comes first, so a reply holding both the error and "OK" is reported
             ' as an error.
-            If ResponseStr.Contains("+CMS ERROR: 500") = True Then
+            If ResponseStr.Contains("ERROR") = True Then
                 OutBoxDropCon(Exxc.Text, "Error")
                 Exit For
             End If
@@ -116,6 +116,7 @@ Partial Public Class frmUssd
             MsgBox("لا توجد اى ارقام ", MsgBoxStyle.Critical)
         End If
         EXCELWORKBOOK.Close()
+        EXCEl.Quit()
         releaseObject(EXCEl)
         releaseObject(EXCELWORKBOOK)
         releaseObject(EXCELWORKSHEET)
@@ -124,6 +125,14 @@ Partial Public Class frmUssd
         If cnd > 1 Then MsgBox("تم تصدير جميع الارقام بنجاح", MsgBoxStyle.Information)
         Exit Sub
 L0:
+        On Error GoTo -1
+        On Error Resume Next
+        If EXCELWORKBOOK IsNot Nothing Then EXCELWORKBOOK.Close(False)
+        If EXCEl IsNot Nothing Then EXCEl.Quit()
+        releaseObject(EXCEl)
+        releaseObject(EXCELWORKBOOK)
+        releaseObject(EXCELWORKSHEET)
+        EXCEl = Nothing
         Me.Cursor = Cursors.Default
         MsgBox("حدث خطء", MsgBoxStyle.Critical)
     End Sub
