@@ -53,23 +53,23 @@ Partial Public Class frmUssd
 
 
         If ch1 Then
-            txtRet01.Text.Replace("العرض غير ساري", "")
+            txtRet01.Text = txtRet01.Text.Replace("العرض غير ساري", "")
         End If
 
         If ch2 Then
-            txtRet02.Text.Replace("العرض غير ساري", "")
+            txtRet02.Text = txtRet02.Text.Replace("العرض غير ساري", "")
         End If
         If ch3 Then
-            txtRet03.Text.Replace("العرض غير ساري", "")
+            txtRet03.Text = txtRet03.Text.Replace("العرض غير ساري", "")
         End If
         If ch4 Then
-            txtRet04.Text.Replace("العرض غير ساري", "")
+            txtRet04.Text = txtRet04.Text.Replace("العرض غير ساري", "")
         End If
         If ch5 Then
-            txtRet05.Text.Replace("العرض غير ساري", "")
+            txtRet05.Text = txtRet05.Text.Replace("العرض غير ساري", "")
         End If
         If ch6 Then
-            txtRet06.Text.Replace("العرض غير ساري", "")
+            txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
 
         ' ussdcount is shared by all four stages and is never reset. The cap of more than 10
@@ -233,23 +233,23 @@ Partial Public Class frmUssd
         End If
 
         If ch1 Then
-            txtRet01.Text.Replace("العرض غير ساري", "")
+            txtRet01.Text = txtRet01.Text.Replace("العرض غير ساري", "")
         End If
 
         If ch2 Then
-            txtRet02.Text.Replace("العرض غير ساري", "")
+            txtRet02.Text = txtRet02.Text.Replace("العرض غير ساري", "")
         End If
         If ch3 Then
-            txtRet03.Text.Replace("العرض غير ساري", "")
+            txtRet03.Text = txtRet03.Text.Replace("العرض غير ساري", "")
         End If
         If ch4 Then
-            txtRet04.Text.Replace("العرض غير ساري", "")
+            txtRet04.Text = txtRet04.Text.Replace("العرض غير ساري", "")
         End If
         If ch5 Then
-            txtRet05.Text.Replace("العرض غير ساري", "")
+            txtRet05.Text = txtRet05.Text.Replace("العرض غير ساري", "")
         End If
         If ch6 Then
-            txtRet06.Text.Replace("العرض غير ساري", "")
+            txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
         ' Second stage. The counter already exceeds 10 after the first stage, so the cap is
         ' reached at the end of the first pass here.
@@ -391,23 +391,23 @@ Partial Public Class frmUssd
         End If
 
         If ch1 Then
-            txtRet01.Text.Replace("العرض غير ساري", "")
+            txtRet01.Text = txtRet01.Text.Replace("العرض غير ساري", "")
         End If
 
         If ch2 Then
-            txtRet02.Text.Replace("العرض غير ساري", "")
+            txtRet02.Text = txtRet02.Text.Replace("العرض غير ساري", "")
         End If
         If ch3 Then
-            txtRet03.Text.Replace("العرض غير ساري", "")
+            txtRet03.Text = txtRet03.Text.Replace("العرض غير ساري", "")
         End If
         If ch4 Then
-            txtRet04.Text.Replace("العرض غير ساري", "")
+            txtRet04.Text = txtRet04.Text.Replace("العرض غير ساري", "")
         End If
         If ch5 Then
-            txtRet05.Text.Replace("العرض غير ساري", "")
+            txtRet05.Text = txtRet05.Text.Replace("العرض غير ساري", "")
         End If
         If ch6 Then
-            txtRet06.Text.Replace("العرض غير ساري", "")
+            txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
 
         Do
@@ -544,23 +544,23 @@ Partial Public Class frmUssd
             GoTo Step0
         End If
         If ch1 Then
-            txtRet01.Text.Replace("العرض غير ساري", "")
+            txtRet01.Text = txtRet01.Text.Replace("العرض غير ساري", "")
         End If
 
         If ch2 Then
-            txtRet02.Text.Replace("العرض غير ساري", "")
+            txtRet02.Text = txtRet02.Text.Replace("العرض غير ساري", "")
         End If
         If ch3 Then
-            txtRet03.Text.Replace("العرض غير ساري", "")
+            txtRet03.Text = txtRet03.Text.Replace("العرض غير ساري", "")
         End If
         If ch4 Then
-            txtRet04.Text.Replace("العرض غير ساري", "")
+            txtRet04.Text = txtRet04.Text.Replace("العرض غير ساري", "")
         End If
         If ch5 Then
-            txtRet05.Text.Replace("العرض غير ساري", "")
+            txtRet05.Text = txtRet05.Text.Replace("العرض غير ساري", "")
         End If
         If ch6 Then
-            txtRet06.Text.Replace("العرض غير ساري", "")
+            txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
 
 ' Step4 is a GoTo loop for the final stage. It follows the same rules as the Do loops above,
@@ -811,8 +811,11 @@ Step1:
     ''' </summary>
     Private Sub btngboxSmsAdd_Click(sender As Object, e As EventArgs) Handles btngboxSmsAdd.Click
 
-        ' txtGboxSub must hold at least 2 characters, or Substring throws. A non-digit first
+        ' txtGboxSub must hold at least 2 characters, or nothing is added. A non-digit first
         ' character makes Val return 0, so the run starts at digit 0.
+        If txtGboxSub.Text.Length < 2 Then
+            Exit Sub
+        End If
         Dim ChNum As Integer = CInt(Val(txtGboxSub.Text.Substring(0, 1)))
         ' The second character's code is the starting point. An uppercase start such as "A" (65)
         ' also walks through the symbols between 'Z' and 'a' before reaching 122 ('z'). A code

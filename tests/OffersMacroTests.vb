@@ -25,7 +25,7 @@ Public Class OffersMacroTests
             Dim f = LineOn(m)
             Helpers.Click(f.btn365_9093)
             Assert.That(Sent(m), Iz.EqualTo({"*365*90#", "*365*91#", "*365*92#", "*365*93#"}))
-            Assert.That(f.txtRet01.Text, Does.StartWith(InProgress & vbCrLf & NotValid))
+            Assert.That(f.txtRet01.Text, Does.StartWith(InProgress & vbCrLf & NotValid.Replace("العرض غير ساري", "")))
             Assert.That(f.chkCh1.Checked, Iz.False)
             f.Hide()
         End Using
