@@ -62,11 +62,11 @@ Partial Public Class frmUssd
             If retstr.Contains(nnax) Then
 
                 iPos = retstr.IndexOf(nnax)
-                ' The number is the 11 characters starting three past the marker. For "7:
+                ' The number is the 11 characters starting one past the end of the marker. For "7:
                 ' 12345678901" the marker is at 0 and Substring(3, 11) gives "12345678901". If
                 ' fewer than 11 characters follow, Substring throws, and this sub has no error
                 ' handler.
-                nnum = retstr.Substring(iPos + 3, 11).Trim
+                nnum = retstr.Substring(iPos + nnax.Length + 1, 11).Trim
 
                 StoredSa3ed_Nums(pp, rr) = nnum
                 allnums = allnums & vbCrLf & rr.ToString & " - " & nnum & vbCrLf
@@ -464,8 +464,8 @@ L0:
         kq = kq & "Values ("
 
         kq = kq & "'" & SqlEsc(cardIDx) & "' , "
-        ' Date.Today becomes text in the current culture's format inside the #...# literal.
-        kq = kq & "#" & Date.Today & "#, "
+        ' Date.Today becomes text in month/day/year format inside the #...# literal.
+        kq = kq & "#" & Date.Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, "
         kq = kq & "'" & SqlEsc(Telnum) & "') "
 
         objData.DatabaseCommand(kq)

@@ -142,12 +142,12 @@ Public Class VfOldTests
     'Each line's list is kept and shown; the two lines' second entries differ.
     <Test>
     Public Sub ViewedListsAreCompared()
-        Using m = Sims(Dialog("*37*3#", Menu, "2", List & T2), Dialog("*37*3#", Menu, "2", List & "01033333333"))
+        Using m = Sims(Dialog("*37*3#", Menu, "2", List & T2 & "\n10: 01044444444"), Dialog("*37*3#", Menu, "2", List & "01033333333"))
             Dim f = Open(m, 2)
             Helpers.Click(f.btnViewSa3edList)
             Helpers.Click(f.btnChkOK)
             Assert.That(m.Log(1), Does.Contain("AT+CUSD=2"))
-            Assert.That({f.txtRet01.Text.Contains("2 - " & T2), f.txtInfo.Text.Contains("ارقام غير متطابقة")}, Iz.EqualTo({True, True}))
+            Assert.That({f.txtRet01.Text.Contains("2 - " & T2), f.txtRet01.Text.Contains("10 - 01044444444"), f.txtInfo.Text.Contains("ارقام غير متطابقة")}, Iz.EqualTo({True, True, True}))
             f.Hide()
         End Using
     End Sub
