@@ -1,6 +1,7 @@
 Imports System.Threading
 Imports System.IO.Ports
 Imports System.Management
+Imports System.Text.RegularExpressions
 
 Partial Public Class frmUssd
     Inherits Form
@@ -318,13 +319,17 @@ Partial Public Class frmUssd
         Dim queryCollection As ManagementObjectCollection = searcher.Get()
         ' The stop box is checked once here, after the query. During the loop, only
         ' TryToIdntyThisModem checks it again.
-        If chkStop.Checked = True Then Exit Sub
+        If chkStop.Checked = True Then
+            queryCollection.Dispose()
+            searcher.Dispose()
+            Exit Sub
+        End If
 
         For Each m As ManagementObject In queryCollection
             ' Once all six labels hold a port name, nothing more can be placed, so the scan ends
             ' early.
             If lblPort1.Text.Trim <> "" And lblPort2.Text.Trim <> "" And lblPort3.Text.Trim <> "" And lblPort4.Text.Trim <> "" And lblPort5.Text.Trim <> "" And lblPort6.Text.Trim <> "" Then
-                Exit Sub
+                Exit For
             End If
 
             ' Entities without a name are skipped.
@@ -376,6 +381,8 @@ Partial Public Class frmUssd
             End If
 
         Next m
+        queryCollection.Dispose()
+        searcher.Dispose()
     End Sub
 
 
@@ -482,15 +489,15 @@ Partial Public Class frmUssd
         If Val(txt205.Text) = 205.0 And Len(ccData1) >= 2 Then
             txtInfo.Text = ccData1 & vbCrLf & txtInfo.Text
         End If
-        ' The prefixes are tested in this order and the first match sets the color. The test is a
-        ' substring search over the whole reply.
-        If ccData1.Contains("60203") Then
+        ' The prefixes are tested in this order and the first match sets the color. The test looks
+        ' for a reply line that starts with the prefix.
+        If Regex.IsMatch(ccData1, "(?m)^60203") Then
             ExxcNum.ForeColor = Color.Green
             EnableThisCheck(ExxcNum)
-        ElseIf ccData1.Contains("60201") Then
+        ElseIf Regex.IsMatch(ccData1, "(?m)^60201") Then
             ExxcNum.ForeColor = Color.Orange
             EnableThisCheck(ExxcNum)
-        ElseIf ccData1.Contains("60202") Then
+        ElseIf Regex.IsMatch(ccData1, "(?m)^60202") Then
             ExxcNum.ForeColor = Color.Red
             EnableThisCheck(ExxcNum)
         Else

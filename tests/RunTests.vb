@@ -33,6 +33,18 @@ Public Class RunTests
         End Using
     End Sub
 
+    'A Vodafone IMSI that holds Etisalat's code further on is still coloured Vodafone.
+    <Test>
+    Public Sub RunColoursTheLineByItsImsiPrefix()
+        Using m As New Modems({"602020000602031"})
+            Dim f = Helpers.OpenForm(7)
+            MysqlConn.OpenDate = Now
+            Helpers.Click(f.btnRefresh)
+            Assert.That(f.lblPort1.ForeColor, Iz.EqualTo(Color.Red))
+            f.Hide()
+        End Using
+    End Sub
+
     <Test>
     Public Sub StopTogglesTheStopBoxThatKeepsRunFromStarting()
         Dim f = Helpers.OpenForm(100)

@@ -11,6 +11,10 @@ Namespace System.Management
         Public Sub New(ByVal scope As String, ByVal queryString As String)
         End Sub
 
+        ' Nothing native is held here, so there is nothing to release.
+        Public Sub Dispose()
+        End Sub
+
         Public Function [Get]() As ManagementObjectCollection
             Dim found As New ManagementObjectCollection
             Dim path As String = Environment.GetEnvironmentVariable("WMI_PNP_ENTITIES")
@@ -30,6 +34,9 @@ Namespace System.Management
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Objects.GetEnumerator()
         End Function
+
+        Public Sub Dispose()
+        End Sub
     End Class
 
     Public Class ManagementObject
