@@ -467,8 +467,7 @@ Partial Public Class frmUssd
                 CMD = GetCommandCode(ussdcode)
                 TxSp.WriteLine(CMD & vbCr)
                 Thread.Sleep(300)
-            End If
-            If DataAr.Contains("0031003A002006440631064206450020062706440645062D064506480644002006270644062E06270635002006280643000A0") Then
+            ElseIf DataAr.Contains("0031003A002006440631064206450020062706440645062D064506480644002006270644062E06270635002006280643000A0") Then
                 ussdcode = "1"
                 CMD = GetCommandCode(ussdcode)
                 TxSp.WriteLine(CMD & vbCr)
