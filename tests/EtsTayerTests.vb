@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-'The Ets, Tayer, EZOO and Nrm Ussd jobs of issue 17 on stand-in modems answering as the wallets do.
+'The Ets, Tayer, EZOO and Nrm Ussd jobs on stand-in modems answering as the wallets do.
 <TestFixture>
 Public Class EtsTayerTests
     Const N1 = "01100000001", N2 = "01100000002", N3 = "01100000003", N9 = "01100000009"

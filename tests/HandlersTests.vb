@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-'The handlers issue 12 wrote for events that had none, each clicked on the form.
+'The handlers written for events that had none, each clicked on the form.
 <TestFixture>
 Public Class HandlersTests
     'Modems with these reply scripts ("|" for a TAB); line k on modem k as Run leaves it: port,

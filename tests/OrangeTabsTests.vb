@@ -1,4 +1,4 @@
-'The jobs of the Orange tabs (issue 16) on stand-in Orange modems: Run reads line k's number
+'The jobs of the Orange tabs on stand-in Orange modems: Run reads line k's number
 '0120000000k from "#119*1#"; the scripts answer with the texts the form looks for ("|" is a TAB).
 <TestFixture>
 Public Class OrangeTabsTests

@@ -1,4 +1,4 @@
-'Orange Cash and Tayer jobs of issue 9, from their buttons, on stand-in modems.
+'Orange Cash and Tayer jobs, from their buttons, on stand-in modems.
 <TestFixture>
 Public Class OrangeTests
     Const Pin = "654321", MsPin = "123456"

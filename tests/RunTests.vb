@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-'The form's own jobs (issue 13): the Run loop and the Main, Gen, C1 and Server tabs.
+'The form's own jobs: the Run loop and the Main, Gen, C1 and Server tabs.
 <TestFixture>
 Public Class RunTests
     'Raises the control's protected On<name>, as a user's action does.

@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-'The jobs of the "VfC Series" panel (issue 14) on stand-in modems answering with the texts the
+'The jobs of the "VfC Series" panel on stand-in modems answering with the texts the
 'form looks for. Run reads the numbers N & 1, N & 2, ...; N & 9 is the next master, N & 8 the
 'credit target.
 <TestFixture>

@@ -1,4 +1,4 @@
-'The Vodafone Cash jobs of issue 7 on stand-in modems. Scripts answer the wallet's menus with
+'The Vodafone Cash jobs on stand-in modems. Scripts answer the wallet's menus with
 'the texts the form looks for ("\n" is a line break); Run reads the numbers 01000000001, ...
 <TestFixture>
 Public Class VodafoneCashTests
