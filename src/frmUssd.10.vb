@@ -574,14 +574,13 @@ FN:
         lblProgress.Text = "OK"
     End Sub
     ''' <summary>
-    ''' For each enabled line that has both a number and a card, sends the charge code and then
-    ''' records the card in the charged archive and in txtInfo. No network reply is read in this
-    ''' routine.
+    ''' For each enabled line that has both a number and a card, sends the charge code and, once it
+    ''' is sent, records the card in the charged archive and in txtInfo. No network reply is read in
+    ''' this routine.
     ''' </summary>
     Private Sub SetUssdOrderCharge()
         On Error Resume Next
-        If lblNum1.Text.Trim <> "" And lblCard1.Text.Trim <> "" And chkCh1.Checked = True Then
-            ApplyUssdCodeCharge(lblPort1, lblCard1.Text.Trim)
+        If lblNum1.Text.Trim <> "" And lblCard1.Text.Trim <> "" And chkCh1.Checked = True AndAlso ApplyUssdCodeCharge(lblPort1, lblCard1.Text.Trim) Then
 
 
             AddCardTochargedarch(lblCard1.Text.Trim, lblNum1.Text)
@@ -590,16 +589,14 @@ FN:
             txtInfo.Text = "تم شحن الكارت" & vbCrLf & lblCard1.Text & vbCrLf & lblNum1.Text & vbCrLf & txtInfo.Text
 
         End If
-        If lblNum2.Text.Trim <> "" And lblCard2.Text.Trim <> "" And chkCh2.Checked = True Then
-            ApplyUssdCodeCharge(lblPort2, lblCard2.Text.Trim)
+        If lblNum2.Text.Trim <> "" And lblCard2.Text.Trim <> "" And chkCh2.Checked = True AndAlso ApplyUssdCodeCharge(lblPort2, lblCard2.Text.Trim) Then
 
             AddCardTochargedarch(lblCard2.Text.Trim, lblNum2.Text)
 
 
             txtInfo.Text = "تم شحن الكارت" & vbCrLf & lblCard2.Text & vbCrLf & lblNum2.Text & vbCrLf & txtInfo.Text
         End If
-        If lblNum3.Text.Trim <> "" And lblCard3.Text.Trim <> "" And chkCh3.Checked = True Then
-            ApplyUssdCodeCharge(lblPort3, lblCard3.Text.Trim)
+        If lblNum3.Text.Trim <> "" And lblCard3.Text.Trim <> "" And chkCh3.Checked = True AndAlso ApplyUssdCodeCharge(lblPort3, lblCard3.Text.Trim) Then
 
 
             AddCardTochargedarch(lblCard3.Text.Trim, lblNum3.Text)
@@ -607,8 +604,7 @@ FN:
 
             txtInfo.Text = "تم شحن الكارت" & vbCrLf & lblCard3.Text & vbCrLf & lblNum3.Text & vbCrLf & txtInfo.Text
         End If
-        If lblNum4.Text.Trim <> "" And lblCard4.Text.Trim <> "" And chkCh4.Checked = True Then
-            ApplyUssdCodeCharge(lblPort4, lblCard4.Text.Trim)
+        If lblNum4.Text.Trim <> "" And lblCard4.Text.Trim <> "" And chkCh4.Checked = True AndAlso ApplyUssdCodeCharge(lblPort4, lblCard4.Text.Trim) Then
 
 
             AddCardTochargedarch(lblCard4.Text.Trim, lblNum4.Text)
@@ -616,8 +612,7 @@ FN:
 
             txtInfo.Text = "تم شحن الكارت" & vbCrLf & lblCard4.Text & vbCrLf & lblNum4.Text & vbCrLf & txtInfo.Text
         End If
-        If lblNum5.Text.Trim <> "" And lblCard5.Text.Trim <> "" And chkCh5.Checked = True Then
-            ApplyUssdCodeCharge(lblPort5, lblCard5.Text.Trim)
+        If lblNum5.Text.Trim <> "" And lblCard5.Text.Trim <> "" And chkCh5.Checked = True AndAlso ApplyUssdCodeCharge(lblPort5, lblCard5.Text.Trim) Then
 
 
             AddCardTochargedarch(lblCard5.Text.Trim, lblNum5.Text)
@@ -625,8 +620,7 @@ FN:
 
             txtInfo.Text = "تم شحن الكارت" & vbCrLf & lblCard5.Text & vbCrLf & lblNum5.Text & vbCrLf & txtInfo.Text
         End If
-        If lblNum6.Text.Trim <> "" And lblCard6.Text.Trim <> "" And chkCh6.Checked = True Then
-            ApplyUssdCodeCharge(lblPort6, lblCard6.Text.Trim)
+        If lblNum6.Text.Trim <> "" And lblCard6.Text.Trim <> "" And chkCh6.Checked = True AndAlso ApplyUssdCodeCharge(lblPort6, lblCard6.Text.Trim) Then
 
 
             AddCardTochargedarch(lblCard6.Text.Trim, lblNum6.Text)
@@ -639,12 +633,12 @@ FN:
     ''' <summary>
     ''' RBEts selects the prefix. For card 123 the code is *556*123#, or *858*123# when RBEts is
     ''' off. The same request is written three times, two seconds apart, and the session is then
-    ''' cancelled with AT+CUSD=2.
+    ''' cancelled with AT+CUSD=2. It returns True only when all of that was sent.
     ''' </summary>
-    Private Sub ApplyUssdCodeCharge(Exxc As Label, UssdCommand As String)
+    Private Function ApplyUssdCodeCharge(Exxc As Label, UssdCommand As String) As Boolean
         On Error GoTo FN
         If Exxc.ForeColor = Color.White Then
-            Exit Sub
+            Exit Function
         End If
         Dim port As New SerialPort
         port.PortName = Exxc.Text
@@ -677,12 +671,13 @@ FN:
         port.WriteLine(UssdCommand1 & vbCr)
         Thread.Sleep(500)
         Application.DoEvents()
+        ApplyUssdCodeCharge = True
 FN:
         port.Close()
         port.Dispose()
         port = Nothing
         Application.DoEvents()
-    End Sub
+    End Function
 
     ''' <summary>
     ''' The first line is read before anything is sent. When ckBox is off, a line gets the code only

@@ -73,12 +73,9 @@ Partial Public Class frmUssd
         System.Windows.Forms.Application.DoEvents()
         If lblNum3.Text.Trim <> "" And chkCh3.Checked = True Then
             Ggg.Start()
-            ' Ggg is stopped but never reset, so the elapsed time carries over from one port to
-            ' the next. Each delay is therefore a running total of waiting time since port 3's
-            ' wait began, not a gap between ports. With delays of 2 and 5 minutes, port 4 waits
-            ' about 3 more minutes, and a smaller delay than the previous port's means no wait at
-            ' all. Time spent inside a transfer is not counted, because the watch is stopped while
-            ' it runs.
+            ' Each port's wait starts from zero, so its delay is the gap after the port before.
+            ' Time spent inside a transfer is not counted, because the watch is stopped while it
+            ' runs.
             Do Until Ggg.ElapsedMilliseconds > Val(txtMoneyMS3Dly.Text) * 60 * 1000
                 txtNextPortNum.Text = "3" : Dim milliseconds, minutes, seconds As Double
                 ' The remaining time is counted in tenths of a second. With a 1.5 minute delay and
@@ -102,7 +99,7 @@ Partial Public Class frmUssd
         End If
         System.Windows.Forms.Application.DoEvents()
         If lblNum4.Text.Trim <> "" And chkCh4.Checked = True Then
-            Ggg.Start() : Dim milliseconds, minutes, seconds As Double
+            Ggg.Restart() : Dim milliseconds, minutes, seconds As Double
             Do Until Ggg.ElapsedMilliseconds > Val(txtMoneyMS4Dly.Text) * 60 * 1000
                 txtNextPortNum.Text = "4"
                 milliseconds = Int((Val(txtMoneyMS4Dly.Text) * 60 * 1000 - Ggg.ElapsedMilliseconds) / 100)
@@ -119,7 +116,7 @@ Partial Public Class frmUssd
         End If
         System.Windows.Forms.Application.DoEvents()
         If lblNum5.Text.Trim <> "" And chkCh5.Checked = True Then
-            Ggg.Start() : Dim milliseconds, minutes, seconds As Double
+            Ggg.Restart() : Dim milliseconds, minutes, seconds As Double
             Do Until Ggg.ElapsedMilliseconds > Val(txtMoneyMS5Dly.Text) * 60 * 1000
                 txtNextPortNum.Text = "5"
                 milliseconds = Int((Val(txtMoneyMS5Dly.Text) * 60 * 1000 - Ggg.ElapsedMilliseconds) / 100)
@@ -136,7 +133,7 @@ Partial Public Class frmUssd
         End If
         System.Windows.Forms.Application.DoEvents()
         If lblNum6.Text.Trim <> "" And chkCh6.Checked = True Then
-            Ggg.Start() : Dim milliseconds, minutes, seconds As Double
+            Ggg.Restart() : Dim milliseconds, minutes, seconds As Double
             Do Until Ggg.ElapsedMilliseconds > Val(txtMoneyMS6Dly.Text) * 60 * 1000
                 txtNextPortNum.Text = "6"
                 milliseconds = Int((Val(txtMoneyMS6Dly.Text) * 60 * 1000 - Ggg.ElapsedMilliseconds) / 100)

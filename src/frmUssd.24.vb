@@ -228,6 +228,7 @@ Partial Public Class frmUssd
             TR_Mony = Val(txtOtransMP.Text)
         End If
 
+        RTC = 0
 TryAgain:
         ModelCommad = "#147#"
 
@@ -238,7 +239,6 @@ TryAgain:
         Threading.Thread.Sleep(1000)
         Application.DoEvents()
 
-        RTC = 0
 ReReadFromPort:
         RTC += 1
         Application.DoEvents()
@@ -399,6 +399,7 @@ L0:
     Private Sub ApplyUssdCodeVCP_EXAll(Exxc As Label, UssdCommand As String, EXmony As String)
 
         On Error GoTo L2
+        If Exxc.ForeColor = Color.White Then Exit Sub
 
         Dim PortCom As New IO.Ports.SerialPort
 

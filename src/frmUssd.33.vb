@@ -173,7 +173,7 @@ Partial Public Class frmUssd
         Dim EEXcom As String
         ' The comparison is strict: rows older than the chosen day are removed, and rows dated on
         ' that day are kept.
-        EEXcom = "delete from numsgifts where xdate < #" & BDatedel.Value.Date & "# "
+        EEXcom = "delete from numsgifts where xdate < #" & BDatedel.Value.Date.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "# "
         objData.DatabaseCommand(EEXcom)
         txtInfo.Text = vbCrLf & "تم الخذف بنجاح " & vbCrLf & txtInfo.Text
 

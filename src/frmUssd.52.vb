@@ -72,9 +72,8 @@ Partial Public Class frmUssd
             txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
 
-        ' ussdcount is shared by all four stages and is never reset. The cap of more than 10
-        ' therefore counts passes across stages. Example: if the first stage runs its full 11
-        ' passes, each later stage starts at 12 and makes a single pass.
+        ' ussdcount counts the passes of a stage and starts from 0 at each stage, so each stage
+        ' has up to 11 passes.
         Do
             ussdcount += 1
 
@@ -150,8 +149,6 @@ Partial Public Class frmUssd
                 GoTo Step0
             End If
 
-            ' With the shared counter, these values of 2, 5 and 8 can only occur during the first
-            ' stage.
             If ussdcount = 2 Or ussdcount = 5 Or ussdcount = 8 Then
                 ReSetUssdOrder()
                 Application.DoEvents()
@@ -251,8 +248,8 @@ Partial Public Class frmUssd
         If ch6 Then
             txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
-        ' Second stage. The counter already exceeds 10 after the first stage, so the cap is
-        ' reached at the end of the first pass here.
+        ' Second stage.
+        ussdcount = 0
         Do
             ussdcount += 1
 
@@ -410,6 +407,7 @@ Partial Public Class frmUssd
             txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
 
+        ussdcount = 0
         Do
             ussdcount += 1
 
@@ -563,8 +561,9 @@ Partial Public Class frmUssd
             txtRet06.Text = txtRet06.Text.Replace("العرض غير ساري", "")
         End If
 
+        ussdcount = 0
 ' Step4 is a GoTo loop for the final stage. It follows the same rules as the Do loops above,
-' including the shared cap.
+' including the cap.
 Step4:
         ussdcount += 1
 

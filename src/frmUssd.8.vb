@@ -461,7 +461,8 @@ Partial Public Class frmUssd
                 End If
             End If
             ' Certain replies are answered by sending a menu choice or a fresh request through
-            ' GetCommandCode, after which the loop reads again.
+            ' GetCommandCode, after which the loop reads again. A fresh request is sent only up to
+            ' the 20th read, as getDNumberVoda reads 20 times.
             If DataAr.Contains("06450631062D06280627002006280643003A000A0") Then
                 ussdcode = "1"
                 CMD = GetCommandCode(ussdcode)
@@ -472,7 +473,7 @@ Partial Public Class frmUssd
                 CMD = GetCommandCode(ussdcode)
                 TxSp.WriteLine(CMD & vbCr)
                 Thread.Sleep(1000)
-            ElseIf DataAr.Contains("ERROR") Or DataAr.Contains("0627062E062A064A062706310020062E0627063706490621000A002D0020002D0020002D000A00300030003A06270644064206270626064") Then
+            ElseIf (DataAr.Contains("ERROR") Or DataAr.Contains("0627062E062A064A062706310020062E0627063706490621000A002D0020002D0020002D000A00300030003A06270644064206270626064")) And tim < 20 Then
                 ussdcode = "#119*1#"
                 CMD = GetCommandCode(ussdcode)
                 TxSp.WriteLine(CMD & vbCr)

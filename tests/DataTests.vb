@@ -44,7 +44,11 @@ Public Class DataTests
         Dim f = Helpers.OpenForm(3)
         f.BDatedel.Value = #1/5/2001 10:30:00 AM#
         Helpers.AnswerInputBox("205205205")
+        'On a day-first machine, too.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         Helpers.Click(f.btnDlGifts)
+        Threading.Thread.CurrentThread.CurrentCulture = culture
         Dim left = db.QueryDatabase("select xdate from numsgifts where mobnum = @p0 order by xdate", Num)
         db.DatabaseCommand("delete from numsgifts where mobnum = @p0", Num)
         Assert.That(left.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))), Iz.EqualTo({#1/5/2001#, #1/9/2001#}))

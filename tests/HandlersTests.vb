@@ -99,15 +99,17 @@ Public Class HandlersTests
 
     <Test>
     Public Sub WholeCashSendsTheBalanceLessTwoToTheTarget()
-        Using m = Sims("*9*7*01000000009*50#|ادخل الرقم السري" & vbLf & "*9*7*01000000009*50#>606060|تم تحويل 50", "")
-            Dim f = Lines(m, 2, 100)
+        Using m = Sims("*9*7*01000000009*50#|ادخل الرقم السري" & vbLf & "*9*7*01000000009*50#>606060|تم تحويل 50", "", "")
+            Dim f = Lines(m, 3, 100)
             f.lblBal1.Text = "52.5" : f.lblCard1.Text = "01000000009"
-            ' Line 2 is under 10: nothing is sent on it, and the click returns.
+            ' Line 2 is under 10 and line 3 is disabled (white port): nothing is sent on them, and
+            ' the click returns.
             f.lblBal2.Text = "8" : f.lblCard2.Text = "01000000009"
+            f.lblBal3.Text = "20" : f.lblCard3.Text = "01000000009" : f.lblPort3.ForeColor = Color.White
             Helpers.Click(f.btnTransAllMony)
             Helpers.LocalDb().DatabaseCommand("delete from numsBal where mobnum like @p0", "0100000000_")
             Assert.That(m.Log(0), Does.Match("\[\*9\*7\*01000000009\*50#][\s\S]*\[606060]"))
-            Assert.That({m.Log(1), f.lblProgress.Text}, Iz.EqualTo({"", "OK"}))
+            Assert.That({m.Log(1), m.Log(2), f.lblProgress.Text}, Iz.EqualTo({"", "", "OK"}))
             f.Hide()
         End Using
     End Sub

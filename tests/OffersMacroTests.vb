@@ -31,6 +31,17 @@ Public Class OffersMacroTests
         End Using
     End Sub
 
+    'A line that keeps getting a reply that is not final has up to eleven passes at each stage.
+    <Test>
+    Public Sub Offers90To93GiveEachStageItsOwnPasses()
+        Using m As New Modems({"602020000000001"}, {"*365*90#" & vbTab & "حاول لاحقا" & vbLf & "*365*91#" & vbTab & "حاول لاحقا" & vbLf & "*365*92#" & vbTab & InProgress})
+            Dim f = LineOn(m)
+            Helpers.Click(f.btn365_9093)
+            Assert.That(Sent(m).Count(Function(x) x = "*365*91#"), Iz.EqualTo(11))
+            f.Hide()
+        End Using
+    End Sub
+
     <Test>
     Public Sub Offer90And901SendTheirCodeAboveLicence10()
         Using m As New Modems({"602020000000001"}, {"*365*90#" & vbTab & InProgress & vbLf & "*365*90*1#" & vbTab & NotValid})

@@ -351,6 +351,19 @@ Public Class OrangeTabsTests
         End Using
     End Sub
 
+    'A menu that keeps timing out is asked again once, not without end, in each of the job's
+    'eleven rounds.
+    <Test>
+    Public Sub PaymentAsksAgainOnceWhenTheMenuTimesOut()
+        Using m = Sims("#100*1*1#|رصيدك دلوقتي 35.5 جنيه" & vbLf & "#147#|لم نتلقى اختيارك في المدة المحددة")
+            Dim f = Form("ckbtnGetOrngBal", "ckbtnOtransRun")
+            f.txtOtransACC.Text = "5551234" : f.txtOtransTN.Text = "7716" : f.txtOtransMP.Text = "0" : f.txtOtransRem.Text = "0"
+            Helpers.Click(f.btnRefresh)
+            Assert.That(m.Log(0).Split({"[#147#]"}, StringSplitOptions.None).Length - 1, Iz.EqualTo(22))
+            f.Hide()
+        End Using
+    End Sub
+
     <Test>
     Public Sub BalanceByAccount()
         Using m = Sims("#147#1*5551234*5551234#|لديك 120.5 جنيه")

@@ -45,6 +45,19 @@ Public Class RunTests
         End Using
     End Sub
 
+    'An Orange line whose number request keeps getting the wrong-choice reply is given up, and
+    'Run ends.
+    <Test>
+    Public Sub RunGivesUpANumberTheNetworkKeepsRefusing()
+        Using m As New Modems({"602010000000001"}, {"#119*1#" & vbTab & "اختيار خاطىء\n- - -\n00:القائمة الرئيسية"})
+            Dim f = Helpers.OpenForm(7)
+            MysqlConn.OpenDate = Now
+            Helpers.Click(f.btnRefresh)
+            Assert.That({f.lblNum1.Text, f.lblProgress.Text}, Iz.EqualTo({"", "OK"}))
+            f.Hide()
+        End Using
+    End Sub
+
     <Test>
     Public Sub StopTogglesTheStopBoxThatKeepsRunFromStarting()
         Dim f = Helpers.OpenForm(100)

@@ -96,6 +96,12 @@ Public Class SmallTabsTests
             Helpers.LocalDb().DatabaseCommand("delete from cardschargearch where cardid = @p0", "555000333")
             Assert.That(m.Log(0), Does.Contain("[*858*555000333#]"))
             Assert.That(arch.Rows(0)(0), Iz.EqualTo(Num1))
+            'A disabled line (white port) sends nothing, so its card is not archived as charged.
+            f.lblCard1.Text = "555000444" : f.lblPort1.ForeColor = Color.White
+            Helpers.Click(f.btnApplyCards2)
+            arch = Helpers.LocalDb().QueryDatabase("select etel from cardschargearch where cardid = @p0", "555000444")
+            Helpers.LocalDb().DatabaseCommand("delete from cardschargearch where cardid = @p0", "555000444")
+            Assert.That({arch.Rows.Count, m.Log(0).Contains("555000444")}, Iz.EqualTo({0, False}))
             f.Hide()
         End Using
     End Sub

@@ -29,6 +29,21 @@ Public Class VodafoneCashTests
         End Using
     End Sub
 
+    'Lines 3 and 4 each wait their own delay after the line before.
+    <Test>
+    Public Sub MasterTransferWaitsEachLinesOwnDelay()
+        Dim script = String.Join(vbLf, {2, 3, 4}.Select(Function(k) "*9*7*0100000000" & k & "*50#|ادخل رقمك السري" & vbLf & "*9*7*0100000000" & k & "*50#>1234|تم تحويل 50"))
+        Using m = Sims(script, "", "", "")
+            Dim f = Lines(3)
+            f.txtMS01.Text = "01000000001" : f.txtPassMs.Text = "1234"
+            f.txtMoneyMS2.Text = "50" : f.txtMoneyMS3.Text = "50" : f.txtMoneyMS4.Text = "50" : f.txtMoneyMS3Dly.Text = "0.02" : f.txtMoneyMS4Dly.Text = "0.02"
+            Helpers.Click(f.btnTransFromMS)
+            Remote("delete from drv_transfer where mob_number = @p0", "01000000001")
+            Assert.That(f.txtNextPortNum.Text, Iz.EqualTo("4"))
+            f.Hide()
+        End Using
+    End Sub
+
     'A master number on none of the lines: line 1 sends nothing.
     <Test>
     Public Sub MasterTransferNeedsTheMasterOnALine()
